@@ -1,0 +1,83 @@
+Public Class frmSendMail
+    Public MSM As SendMailInfo
+    Public SentToAddresses As String
+    Private Sub frmSendMail_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Close()
+    End Sub
+
+    Private Sub btnSendMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendMail.Click
+        EmailTheFile()
+    End Sub
+    Sub EmailTheFile()
+
+        Try
+            With Form1.EzPl1.Rtb1
+                ' Without a file name nothing is saved or sent, and no message is shown.
+                If .rtbFileName <> "" Then
+                    .SendMailResult = False
+                    .FF = FileFromFullPath(.rtbFileName)
+                    .FF1 = "D:\" & .FF
+                    .RichTextBox1.SaveFile(.FF1)
+                    MSM = GetMailInfo()
+                    MSM.SendMailFile = .FF1
+                    If MSM.SendMailSubject = "<FileName>" Then
+                        MSM.SendMailSubject = .FF
+                    End If
+                    SentToAddresses = ""
+                    ' This tests the item count, not the checked count, so with nothing checked an
+                    ' empty list is stored and sent.
+                    If CheckedListBox1.Items.Count > 0 Then
+                        For i = 0 To CheckedListBox1.Items.Count - 1
+                            If CheckedListBox1.GetItemChecked(i) Then
+                                ' Each checked item gets a trailing comma, e.g. "a@x,b@y,".
+                                SentToAddresses = SentToAddresses & CheckedListBox1.Items.Item(i) & ","
+                            End If
+                        Next
+                        Pstr = SetProperty(Pstr, "SelectedEditors", SentToAddresses, True)
+                        MSM.SendMailTo = SentToAddresses
+                        Form1.EzPl1.Rtb1.MSM2 = MSM
+                        ' RunWorkerAsync throws if the worker is still busy; the Catch below
+                        ' reports it.
+                        .BackgroundWorker1.RunWorkerAsync()
+                    Else
+                        MsgBox("no selected item")
+                    End If
+                End If
+            End With
+        Catch ex As Exception
+            MsgBox("Send Mail Form> Sub EmailTheFile> Error: " & ex.Message)
+        End Try
+    End Sub
+
+
+    Private Sub frmSendMail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        CheckedListBox1.Items.Clear()
+        Dim dirs() As String
+        Dim ed As String = GetProperty(Pstr, "SelectedEditors")
+        Try
+            dirs = IO.File.ReadAllLines("editors.txt")
+            ' The first two lines of editors.txt are always skipped, as are lines of three
+            ' characters or fewer and lines starting with "#".
+            For i = 2 To dirs.Length - 1
+                If dirs(i).Length > 3 And Strings.Left(dirs(i), 1) <> "#" Then
+                    Dim itemIndex As Integer = CheckedListBox1.Items.Add(dirs(i))
+                    ' This is a substring test, so an editor is pre-checked whenever its line
+                    ' appears anywhere in the saved list.
+                    If InStr(ed, dirs(i)) > 0 Then
+                        CheckedListBox1.SetItemChecked(itemIndex, True)
+                    End If
+                End If
+            Next
+
+        Catch ex As Exception
+            MsgBox("Send Mail Form Activated, Error: " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub CheckedListBox1_ItemCheck(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles CheckedListBox1.ItemCheck
+
+    End Sub
+End Class
