@@ -577,7 +577,7 @@ Public Class Form1
             ' Each stored key sets one menu check, in this order. The first exception stops the
             ' options after it.
             Dim Tmp = GetProperty(p, "Baghdadi")
-            EzPl1.Rtb1.BaghdadiToolStripMenuItem.Checked = CBool(Tmp)
+            EzPl1.Rtb1.ZalsatraToolStripMenuItem.Checked = CBool(Tmp)
 
             Tmp = GetProperty(p, "Repeat")
             EzPl1.Rtb1.RepeatToolStripMenuItem.Checked = CBool2(Tmp)
@@ -793,7 +793,7 @@ Public Class Form1
         Prop = SetProperty(Prop, "SidebarVisible", tmpVis, False)
 
         Prop = SetProperty(Prop, "AutoSave", EzPl1.Rtb1.AutoSaveevery5MinsToolStripMenuItem.Checked, False)
-        Prop = SetProperty(Prop, "baghdadi", EzPl1.Rtb1.BaghdadiToolStripMenuItem.Checked, False)
+        Prop = SetProperty(Prop, "baghdadi", EzPl1.Rtb1.ZalsatraToolStripMenuItem.Checked, False)
         Prop = SetProperty(Prop, "Repeat", EzPl1.Rtb1.RepeatToolStripMenuItem.Checked, False)
         Prop = SetProperty(Prop, "Timing", EzPl1.Rtb1.TimingToolStripMenuItem.Checked, False)
 

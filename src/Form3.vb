@@ -30,6 +30,21 @@ Public Class Form3
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' Enter activates and Esc cancels, as the two buttons do. Where the form's AcceptButton or
+    ''' CancelButton has taken the key first, it never reaches here, so the check runs once.
+    ''' </summary>
+    Private Sub TextBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox2.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Enter
+                e.SuppressKeyPress = True
+                Button3.PerformClick()
+            Case Keys.Escape
+                e.SuppressKeyPress = True
+                Button1.PerformClick()
+        End Select
+    End Sub
+
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         OpenActivationGuide()
     End Sub

@@ -20,7 +20,7 @@ Partial Public Class RTB
         PreventDeletingBigText = False
         Try
             Dim ext As String
-            ext = ExtensionFromFileName(FileName)
+            ext = Form1.EzPl1.EzP1.Extension(FileName)
             Select Case ext.ToLower()
                 ' "doc" is loaded as rich text like "rtf". Every other extension, including htm
                 ' and srt, is read as plain text.
@@ -130,7 +130,7 @@ Partial Public Class RTB
             TextBoxHeightToolStripMenuItem.Text = Langs(25)
             TextBoxWidthToolStripMenuItem.Text = Langs(26)
             AutoSaveevery5MinsToolStripMenuItem.Text = Langs(27)
-            BaghdadiToolStripMenuItem.Text = Langs(28)
+            ZalsatraToolStripMenuItem.Text = Langs(28)
             TimingToolStripMenuItem.Text = Langs(29)
             TMITimingDelay.Text = Langs(30)
             RepeatToolStripMenuItem.Text = Langs(31)
@@ -234,7 +234,7 @@ Partial Public Class RTB
 
         Dim str As String = RichTextBox1.Text
         Dim st As Long = RichTextBox1.SelectionStart
-        Dim en As Long
+        Dim en As Integer
         Dim numb As Long = 0
         Dim prevNumb As Long = 1
         Dim strNumb As String = ""
@@ -320,7 +320,7 @@ Partial Public Class RTB
         If FileToSave = "" Then FileToSave = rtbFileName
         Try
             Dim ext As String
-            ext = ExtensionFromFileName(FileToSave)
+            ext = Form1.EzPl1.EzP1.Extension(FileToSave)
             Select Case ext.ToLower()
                 Case "rtf", "doc"
                     RichTextBox1.SaveFile(FileToSave)
@@ -477,7 +477,7 @@ Partial Public Class RTB
 
     End Sub
 
-    Private Sub RTB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RTB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PlaceAll()
         RefreshDictionaryDatabaseToolStripMenuItem.PerformClick()
         AddExtToFileDialogs()

@@ -150,11 +150,11 @@ Partial Public Class RTB
 
     End Sub
 
-    Private Sub RTB_Resize(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RTB_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
         PlaceAll()
     End Sub
 
-    Private Sub RTB_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RTB_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
         ' Hiding the control stops autosave and blocks input until it is shown again.
         tmrAutoSave.Enabled = Me.Visible
         Me.Enabled = Me.Visible

@@ -11,6 +11,52 @@ Partial Public Class RTB
     Friend WithEvents ZalsatraToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     ''' <summary>
+    ''' The transcript's file; "" until one is opened or saved.
+    ''' </summary>
+    Public rtbFileName As String = ""
+    Public LastChangesSaved As Boolean = True
+    Public LastChangesAutoSaved As Boolean = True
+    Public PreventDeletingBigText As Boolean = True
+    Private rtbText As String = ""
+    ''' <summary>
+    ''' The text as it stood at the end of the last KeyUp.
+    ''' </summary>
+    Private PT2 As String = ""
+    Private CurrentLan As String = ""
+    Private PrevLan As String = ""
+    ''' <summary>
+    ''' The start, in seconds, of the last subtitle entry made.
+    ''' </summary>
+    Private sbPrevTime As Long
+    Private tmpFile As String = ""
+    Public FF As String
+    Public FF1 As String
+
+    ''' <summary>
+    ''' Eight characters, hours:minutes:seconds, so 3725 becomes "01:02:05".
+    ''' </summary>
+    Public Function SecToHMS(ByVal Sec As Long) As String
+        Return Format(Sec \ 3600, "00") & ":" & Format((Sec Mod 3600) \ 60, "00") & ":" & Format(Sec Mod 60, "00")
+    End Function
+
+    ''' <summary>
+    ''' Hours:minutes, so 3725 becomes "01:02".
+    ''' </summary>
+    Public Function SecToHM(ByVal Sec As Long) As String
+        Return Format(Sec \ 3600, "00") & ":" & Format((Sec Mod 3600) \ 60, "00")
+    End Function
+
+    ''' <summary>
+    ''' Whole minutes, so 3725 becomes "62". With "Add 1 minute to Tiny Files" checked, a file under
+    ''' an hour counts one minute more.
+    ''' </summary>
+    Public Function SecToM(ByVal Sec As Long) As String
+        Dim M As Long = Sec \ 60
+        If Add1MinuteToTinyFilesToolStripMenuItem.Checked And Sec < 3600 Then M += 1
+        Return CStr(M)
+    End Function
+
+    ''' <summary>
     ''' Counts words as spaces plus one, after line feeds become spaces and runs of spaces collapse.
     ''' "a  b" + LF + "c" becomes "a b c", which has length 5 and length 3 without spaces, giving 3
     ''' words. Empty or all-space text gives 0, and tabs and carriage returns do not separate words.

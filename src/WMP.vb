@@ -138,6 +138,13 @@ Public Class WMP
             End If
         End If
     End Sub
+    ''' <summary>
+    ''' True on Windows 7, where Play raises PlayStateChanged itself.
+    ''' </summary>
+    Private Function Win7() As Boolean
+        Dim v As Version = Environment.OSVersion.Version
+        Return Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso v.Major = 6 AndAlso v.Minor = 1
+    End Function
     Public Sub Pause()
         ' This only pauses while playing, so calling it when paused or stopped does nothing.
         If AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsPlaying Then AxWindowsMediaPlayer1.Ctlcontrols.pause()

@@ -163,11 +163,11 @@ Module mdlRuzShomar
             Case 0
                 CurrentMonth = Month(DateAndTime.Now)
             Case 1
-                m = Split(MiladiToShamsi(Year(DateAndTime.Now), Month(DateAndTime.Now), Day(DateAndTime.Now)), "-")
+                m = Split(MiladiToShamsi(Year(DateAndTime.Now), Month(DateAndTime.Now), DateAndTime.Day(DateAndTime.Now)), "-")
                 ' Element 1 of the "year-month-day" result is the month.
                 CurrentMonth = Val(m(1))
             Case 2
-                m = Split(MiladiToGhamari(Year(DateAndTime.Now), Month(DateAndTime.Now), Day(DateAndTime.Now)), "-")
+                m = Split(MiladiToGhamari(Year(DateAndTime.Now), Month(DateAndTime.Now), DateAndTime.Day(DateAndTime.Now)), "-")
                 CurrentMonth = Val(m(1))
         End Select
     End Function
