@@ -718,9 +718,9 @@ Module mdlEZCorrect
         FarsiSpecial.NFAfterHeh = SpellFolder & "Farsi\NFAfterHeh.txt"
         FarsiSpecial.NFBefore = SpellFolder & "Farsi\NFBefore.txt"
         FarsiSpecial.AlefHamzeh = SpellFolder & "Farsi\alef-hamzeh.txt"
-        FarsiSpecial.Nimfaseleh = SpellFolder & "farsi\Nimfaseleh.txt"
-        FarsiSpecial.Tanvin = SpellFolder & "farsi\Tanvin.txt"
-        FarsiSpecial.VavHamzeh = SpellFolder & "farsi\vav-hamzeh.txt"
+        FarsiSpecial.Nimfaseleh = SpellFolder & "Farsi\Nimfaseleh.txt"
+        FarsiSpecial.Tanvin = SpellFolder & "Farsi\Tanvin.txt"
+        FarsiSpecial.VavHamzeh = SpellFolder & "Farsi\vav-hamzeh.txt"
         Try
             FarsiSpecial.AlefHamzehArray = IO.File.ReadAllLines(FarsiSpecial.AlefHamzeh)
             FarsiSpecial.NFAfterArray = IO.File.ReadAllLines(FarsiSpecial.NFAfter)

@@ -53,6 +53,7 @@ Public Module mdlSendMail
                         If Trim(Address) <> "" Then Message.To.Add(Trim(Address))
                     Next
                     Message.Subject = Info.SendMailSubject
+                    Message.Body = ""
                     Message.Attachments.Add(New System.Net.Mail.Attachment(Info.SendMailFile))
                     Client.Send(Message)
                 End Using

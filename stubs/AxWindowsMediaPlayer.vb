@@ -96,7 +96,7 @@ Namespace AxWMPLib
         End Property
 
         ''' <summary>
-        ''' Loading a file that exists rewinds to 0 and leaves the player Ready, or Playing when
+        ''' Loading stops what plays. A file that exists is loaded at 0 and leaves the player Ready, or Playing when
         ''' settings.autoStart is on. Any other URL leaves it Undefined.
         ''' </summary>
         Public Property URL As String
@@ -104,6 +104,9 @@ Namespace AxWMPLib
                 Return mURL
             End Get
             Set(ByVal value As String)
+                If mState = WMPLib.WMPPlayState.wmppsPlaying OrElse mState = WMPLib.WMPPlayState.wmppsPaused Then
+                    SetState(WMPLib.WMPPlayState.wmppsStopped)
+                End If
                 mURL = value
                 EndTimer.Enabled = False
                 Clock.Reset()

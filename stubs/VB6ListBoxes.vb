@@ -107,7 +107,10 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End Get
         End Property
 
-        Public Overrides Sub Refresh()
+        ''' <summary>
+        ''' Reads the folder again, as VB6's Refresh does; the framework's own repaints do not.
+        ''' </summary>
+        Public Shadows Sub Refresh()
             Fill()
             MyBase.Refresh()
         End Sub
@@ -202,7 +205,10 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End Get
         End Property
 
-        Public Overrides Sub Refresh()
+        ''' <summary>
+        ''' Reads the folder again, as VB6's Refresh does; the framework's own repaints do not.
+        ''' </summary>
+        Public Shadows Sub Refresh()
             Fill()
             MyBase.Refresh()
         End Sub
@@ -225,10 +231,8 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Catch ex As UnauthorizedAccessException
             End Try
             Names.Sort(StringComparer.OrdinalIgnoreCase)
-            BeginUpdate()
             Items.Clear()
             Items.AddRange(Names.ToArray())
-            EndUpdate()
         End Sub
     End Class
 End Namespace

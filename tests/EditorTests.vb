@@ -1,0 +1,104 @@
+''' <summary>
+''' The editor RTB inside the main window: its file, backup, search, insert and spell-check jobs.
+''' </summary>
+Public Class EditorTests
+    Inherits ProgramTest
+
+    <Fact>
+    Public Sub OpenAndSaveATranscript()
+        Dim FileName As String = App.MediaDir & "\open.txt"
+        File.WriteAllText(FileName, "first line" & vbLf & "second line")
+        UI.Run(Sub()
+                   Dim r As RTB = App.Editor()
+                   r.OpenFile(FileName)
+                   Assert.Equal("first line" & vbLf & "second line", r.RichTextBox1.Text)
+                   r.RichTextBox1.AppendText(vbLf & "third line")
+                   Assert.False(r.LastChangesSaved)
+                   r.SaveToolStripMenuItem.PerformClick()
+                   Assert.True(r.LastChangesSaved)
+                   Assert.Equal(FileName, GetProperty(Pstr, "rtbLastFile"))
+               End Sub)
+        Assert.Equal("first line" & vbCrLf & "second line" & vbCrLf & "third line", File.ReadAllText(FileName))
+    End Sub
+
+    <Fact>
+    Public Sub AutoSaveWritesABackupBesideTheTranscript()
+        Dim FileName As String = App.MediaDir & "\backed.txt"
+        File.WriteAllText(FileName, "old")
+        UI.Run(Sub()
+                   Dim r As RTB = App.Editor()
+                   r.OpenFile(FileName)
+                   r.RichTextBox1.Text = "kept in a backup"
+                   r.AutoSaveevery5MinsToolStripMenuItem.Checked = True
+                   r.AutoSave()
+                   r.AutoSaveevery5MinsToolStripMenuItem.Checked = False
+               End Sub)
+        Dim Backup As String = GetProperty(Pstr, "rtbLastTMPFile")
+        Assert.StartsWith(App.MediaDir & "\\backup2min\BKP", Backup)
+        Assert.Equal("kept in a backup", File.ReadAllText(Backup))
+        Assert.Contains(Backup, File.ReadAllText(Path.Combine(App.BinDir, "log.txt")))
+        Assert.Equal("old", File.ReadAllText(FileName))
+    End Sub
+
+    <Fact>
+    Public Sub FindAndFindNextSelectEachMatch()
+        UI.Run(Sub()
+                   Dim r As RTB = App.Editor()
+                   r.RichTextBox1.Text = "one Two three two"
+                   r.RichTextBox1.SelectionStart = 0
+                   UI.InputAnswers.Enqueue("TWO")
+                   r.FindTool.PerformClick()
+                   Assert.Equal(4, r.RichTextBox1.SelectionStart)
+                   Assert.Equal(3, r.RichTextBox1.SelectionLength)
+                   r.FindNextToolStripMenuItem.PerformClick()
+                   Assert.Equal(14, r.RichTextBox1.SelectionStart)
+                   r.FindNextToolStripMenuItem.PerformClick()
+                   Assert.Equal({"Not Found"}, UI.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WordCountIsInsertedAtTheCaret()
+        UI.Run(Sub()
+                   Dim r As RTB = App.Editor()
+                   r.RichTextBox1.Text = "one  two" & vbLf & "three "
+                   r.RichTextBox1.SelectionStart = r.RichTextBox1.TextLength
+                   r.NumberOfWordsToolStripMenuItem.PerformClick()
+                   Assert.Equal("one  two" & vbLf & "three Words: 3", r.RichTextBox1.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TimeInsertsShowThePositionAndTheDuration()
+        UI.Run(Sub()
+                   Dim f As Form1 = PlayerTests.Load("a.wav")
+                   Dim r As RTB = App.Editor()
+                   f.EzPl1.EzP1.CurPos = 45
+                   r.CurrentTimeToolStripMenuItem.PerformClick()
+                   r.TotalSecondsToolStrip.PerformClick()
+                   r.Add1MinuteToTinyFilesToolStripMenuItem.Checked = False
+                   r.TotalMinutesToolStrip.PerformClick()
+                   r.Add1MinuteToTinyFilesToolStripMenuItem.Checked = True
+                   r.TotalMinutesToolStrip.PerformClick()
+                   Assert.Equal("[00:00:45][00:01:00][00:01] (1min)[00:01] (2min)", r.RichTextBox1.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SpellCheckFlagsAnUnknownWordOnly()
+        UI.Run(Sub()
+                   Dim r As RTB = App.Editor()
+                   r.EnglishSpellCheckToolStripMenuItem.Checked = True
+                   r.LastMistake = ""
+                   For Each Typed As String In {"hello world ", "hello wrold "}
+                       r.RichTextBox1.Text = ""
+                       UI.Key(r.RichTextBox1, Keys.A)
+                       r.RichTextBox1.Text = Typed
+                       r.RichTextBox1.SelectionStart = Typed.Length
+                       UI.Key(r.RichTextBox1, Keys.Space)
+                   Next
+                   r.EnglishSpellCheckToolStripMenuItem.Checked = False
+                   Assert.Equal("wrold", r.LastMistake)
+               End Sub)
+    End Sub
+End Class

@@ -1,0 +1,142 @@
+Imports System.Collections.ObjectModel
+Imports System.Reflection
+Imports Microsoft.VisualBasic.ApplicationServices
+
+''' <summary>
+''' The main window's jobs, through Form1 as the program starts it.
+''' </summary>
+Public Class MainWindowTests
+    Inherits ProgramTest
+
+    <Fact>
+    Public Sub StartRestoresTheLastFolderAndFile()
+        UI.Run(Sub() App.Main())
+        Assert.Equal(App.MediaDir, App.StartFolder)
+        Assert.Equal("b.wav", App.StartFile)
+        Assert.Equal(App.MediaDir & "\b.wav", App.StartSource)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingSavesTheSettings()
+        UI.Run(Sub()
+                   Dim f As Form1 = App.Main()
+                   f.DirListBox1.Path = App.MediaDir
+                   f.FileListBox1.SelectedIndex = f.FileListBox1.Items.IndexOf("a.wav")
+                   f.OpenFile()
+                   f.EzPl1.Panel1.pStep = 9
+                   f.EzPl1.Rtb1.ZalsatraToolStripMenuItem.Checked = True
+                   f.Close()
+                   Assert.True(f.IsDisposed)
+               End Sub)
+        Dim Saved As String = File.ReadAllText(PropertiesFile)
+        Assert.Equal("9", GetProperty(Saved, "LastStep"))
+        Assert.Equal("True", GetProperty(Saved, "Baghdadi"))
+        UI.Run(Sub()
+                   Dim f As Form1 = App.Main()
+                   Assert.Equal(9.0!, f.EzPl1.Panel1.pStep)
+                   Assert.True(f.EzPl1.Rtb1.ZalsatraToolStripMenuItem.Checked)
+                   f.EzPl1.Rtb1.ZalsatraToolStripMenuItem.Checked = False
+               End Sub)
+        Assert.Empty(UI.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub EnterOnAFolderListsItsRecordings()
+        Directory.CreateDirectory(Path.Combine(App.MediaDir, "sub"))
+        App.WriteWav(Path.Combine(App.MediaDir, "sub", "c.wav"), 5)
+        UI.Run(Sub()
+                   Dim f As Form1 = App.Main()
+                   f.DirListBox1.Path = App.MediaDir
+                   f.DirListBox1.Refresh()
+                   Assert.Contains("a.wav", f.FileListBox1.Items.Cast(Of String))
+                   Assert.DoesNotContain("notes.txt", f.FileListBox1.Items.Cast(Of String))
+                   f.DirListBox1.SelectedIndex = f.DirListBox1.Items.IndexOf("sub")
+                   UI.Key(f.DirListBox1, Keys.Enter)
+                   Assert.Equal({"c.wav"}, f.FileListBox1.Items.Cast(Of String).ToArray())
+                   Assert.Equal(Path.Combine(App.MediaDir, "sub"), GetProperty(Pstr, "LastPath"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EnterOnAFilePlaysItAndAgainPausesIt()
+        UI.Run(Sub()
+                   Dim f As Form1 = App.Main()
+                   f.DirListBox1.Path = App.MediaDir
+                   f.FileListBox1.SelectedIndex = f.FileListBox1.Items.IndexOf("a.wav")
+                   UI.Key(f.FileListBox1, Keys.Enter)
+                   Assert.Equal(App.MediaDir & "\a.wav", f.EzPl1.EzP1.Source)
+                   Assert.Equal(EzP.PlyState.Playing, f.EzPl1.EzP1.PlayState)
+                   Assert.Equal(60L, f.EzPl1.EzP1.Duration)
+                   UI.Key(f.FileListBox1, Keys.Enter)
+                   Assert.Equal(EzP.PlyState.Paused, f.EzPl1.EzP1.PlayState)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub F2SplitsThePlayingFileAtThePosition()
+        Dim Whole As String = Path.Combine(App.MediaDir, "split.wav")
+        App.WriteWav(Whole, 40)
+        UI.Run(Sub()
+                   Dim f As Form1 = PlayerTests.Load("split.wav")
+                   f.EzPl1.EzP1.CurPos = 10
+                   UI.Key(f.EzPl1.Panel1, Keys.F2)
+                   Assert.Equal("split-Slice2.wav", f.FileListBox1.FileName)
+                   Assert.Equal(App.MediaDir & "\split-Slice2.wav", f.EzPl1.EzP1.Source)
+               End Sub)
+        Dim Length As Long = New FileInfo(Whole).Length
+        Assert.Equal(Length \ 4, New FileInfo(Path.Combine(App.MediaDir, "split-Slice1.wav")).Length)
+        Assert.Equal(Length - Length \ 4, New FileInfo(Path.Combine(App.MediaDir, "split-Slice2.wav")).Length)
+    End Sub
+
+    <Fact>
+    Public Sub UpAndDownOnThePanelChangeTheSpeedByAStep()
+        UI.Run(Sub()
+                   Dim p As EzPl = PlayerTests.Load("a.wav").EzPl1
+                   UI.Key(p.Panel1, Keys.Up)
+                   Assert.Equal(1.051, p.EzP1.Wmp1.AxWindowsMediaPlayer1.settings.rate, 6)
+                   UI.Key(p.Panel1, Keys.Up)
+                   Assert.Equal(1.102, p.EzP1.Wmp1.AxWindowsMediaPlayer1.settings.rate, 6)
+                   UI.Key(p.Panel1, Keys.Down)
+                   UI.Key(p.Panel1, Keys.Down)
+                   Assert.Equal(1.0, p.EzP1.Wmp1.AxWindowsMediaPlayer1.settings.rate, 6)
+                   UI.Key(p.Panel1, Keys.Down)
+                   Assert.Equal(0.949, p.EzP1.Wmp1.AxWindowsMediaPlayer1.settings.rate, 6)
+                   UI.Key(p.Panel1, Keys.Up)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StudyModeGivesThePlayerTheWholeWidth()
+        UI.Run(Sub()
+                   Dim f As Form1 = App.Main()
+                   UI.Key(f.FileListBox1, Keys.F6)
+                   Assert.True(f.CurrentStudyMode)
+                   Assert.Equal(f.Width, f.EzPl1.Width)
+                   UI.Key(f.EzPl1.Panel1, Keys.Escape)
+                   Assert.False(f.CurrentStudyMode)
+                   Assert.Equal(f.FileListBox1.Left, f.EzPl1.Width)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ASecondStartHandsItsFileToTheFirst()
+        UI.Run(Sub()
+                   Dim f As Form1 = PlayerTests.Load("a.wav")
+                   ' The second start comes from another window, which has the focus.
+                   Dim Other As New Form
+                   Other.Show()
+                   Other.Activate()
+                   UI.Pump(200)
+                   Dim Application As Object = Global.EZTranscribe.My.MyProject.Application
+                   Dim Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+                   GetType(WindowsFormsApplicationBase).GetMethod("OnCreateMainForm", Flags).Invoke(Application, Nothing)
+                   Dim Args As New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)({App.MediaDir & "\b.wav"}), True)
+                   GetType(WindowsFormsApplicationBase).GetMethod("OnStartupNextInstance", Flags).Invoke(Application, {Args})
+                   Dim HandedOn As Boolean = PumpUntil(Function() f.EzPl1.EzP1.Source = App.MediaDir & "\b.wav")
+                   Other.Close()
+                   Assert.True(HandedOn)
+                   Assert.False(Global.EZTranscribe.My.MyProject.Application.NewCmdLine)
+                   Assert.Equal("b.wav", f.FileListBox1.FileName)
+               End Sub)
+    End Sub
+End Class

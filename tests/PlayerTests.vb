@@ -1,0 +1,63 @@
+''' <summary>
+''' The player panel EzPl: its play/pause and step control (Panel) and the player behind it.
+''' </summary>
+Public Class PlayerTests
+    Inherits ProgramTest
+
+    ''' <summary>
+    ''' Loads a recording of the media folder paused, as the main window does for a single file.
+    ''' </summary>
+    Friend Shared Function Load(ByVal Name As String) As Form1
+        Dim f As Form1 = App.Main()
+        f.DirListBox1.Path = App.MediaDir
+        f.FileListBox1.Refresh()
+        f.FileListBox1.SelectedIndex = f.FileListBox1.Items.IndexOf(Name)
+        f.OpenFile(True)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub ArrowKeysOnThePanelStepThePlayerByTheStep()
+        UI.Run(Sub()
+                   Dim p As EzPl = Load("a.wav").EzPl1
+                   p.Panel1.pStep = 5
+                   p.EzP1.CurPos = 20
+                   UI.Key(p.Panel1, Keys.Left)
+                   Assert.Equal(15L, p.EzP1.CurPos)
+                   UI.Key(p.Panel1, Keys.Right)
+                   UI.Key(p.Panel1, Keys.Right)
+                   Assert.Equal(25L, p.EzP1.CurPos)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ThePanelAndThePlayerKeepInStep()
+        UI.Run(Sub()
+                   Dim p As EzPl = Load("a.wav").EzPl1
+                   UI.Key(p.Panel1, Keys.Space)
+                   Assert.Equal(EzP.PlyState.Playing, p.EzP1.PlayState)
+                   UI.Key(p.Panel1, Keys.Space)
+                   Assert.Equal(EzP.PlyState.Paused, p.EzP1.PlayState)
+                   Assert.Equal(Panel.PPStatusType.Paused, p.Panel1.PPStatus)
+                   p.EzP1.Play()
+                   Assert.Equal(Panel.PPStatusType.IsPlaying, p.Panel1.PPStatus)
+                   p.EzP1.Pause()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AtTheEndOfAFilePlayAllMovesToTheNext()
+        UI.Run(Sub()
+                   Dim f As Form1 = Load("a.wav")
+                   f.EzPl1.chkPlayAll.Checked = True
+                   f.EzPl1.EzP1.Play()
+                   f.EzPl1.EzP1.CurPos = 59
+                   Dim Moved As Boolean = PumpUntil(Function() f.EzPl1.EzP1.Source.EndsWith("\b.wav"), 5000)
+                   f.EzPl1.chkPlayAll.Checked = False
+                   Assert.True(Moved)
+                   Assert.Equal("b.wav", f.FileListBox1.FileName)
+                   Assert.True(PumpUntil(Function() f.EzPl1.EzP1.PlayState = EzP.PlyState.Playing, 3000))
+                   f.EzPl1.EzP1.Pause()
+               End Sub)
+    End Sub
+End Class
