@@ -110,7 +110,7 @@ Public Class Panel
         RaiseEvent PanelKeyUp(e)
     End Sub
 
-    Public Sub TogglePPStatus()
+    Private Sub TogglePPStatus()
         If PPStatus = PPStatusType.IsPlaying Then
             PPStatus = PPStatusType.Paused
         Else
