@@ -26,13 +26,11 @@ Public Module mdlSendMail
         Dim Info As SendMailInfo
         Info.SendMailServer = GetProperty(Pstr, "MailServer")
         Info.SendMailPort = Val(GetProperty(Pstr, "MailPort"))
-        If Info.SendMailPort <= 0 Then Info.SendMailPort = 25
         Info.SendMailFrom = GetProperty(Pstr, "MailFrom")
         Info.SendMailUser = GetProperty(Pstr, "MailUser")
         Info.SendMailPassword = GetProperty(Pstr, "MailPassword")
         Info.SendMailSSL = CBool2(GetProperty(Pstr, "MailSSL"))
         Info.SendMailSubject = GetProperty(Pstr, "MailSubject")
-        If Info.SendMailSubject = "" Then Info.SendMailSubject = "<FileName>"
         Return Info
     End Function
 

@@ -25,9 +25,9 @@ Module mdlSerial
     ''' <summary>
     ''' Turns a computer ID into the number that its key shows, for the current offset.
     ''' </summary>
-    Function ChangeCID(ByVal ComputerID As String) As Long
+    Function ChangeCID(ByVal ID As String) As Long
         Dim n As Long = 0
-        For Each c As Char In Trim(ComputerID)
+        For Each c As Char In Trim(ID)
             n = (n * (7 + offset) + AscW(c) * (13 + 2 * offset)) Mod 9999991
         Next
         Return n

@@ -91,6 +91,15 @@ Public Module UI
         GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(k)})
     End Sub
 
+    ''' <summary>
+    ''' Disposes the dialogs answered and the windows still open (call on the UI thread).
+    ''' </summary>
+    Public Sub DisposeAll()
+        For Each f As Form In Answered.Concat(Application.OpenForms.Cast(Of Form)).ToList()
+            f.Dispose()
+        Next
+    End Sub
+
     Private Sub Serve()
         AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception)
         Dim Watcher As New Windows.Forms.Timer With {.Interval = 50}
