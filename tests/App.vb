@@ -24,8 +24,9 @@ Public Module App
         File.WriteAllText(Path.Combine(MediaDir, "notes.txt"), "not a recording")
         Dim Spell As String = Path.Combine(BinDir, "spell")
         If Directory.Exists(Spell) Then Directory.Delete(Spell, True)
-        For Each f As String In Directory.GetFiles(Path.Combine(BinDir, "data", "spell"), "*", SearchOption.AllDirectories)
-            Dim Target As String = Spell & f.Substring(Path.Combine(BinDir, "data", "spell").Length)
+        Dim TestSpell As String = Path.Combine(BinDir, "data", "spell")
+        For Each f As String In Directory.GetFiles(TestSpell, "*", SearchOption.AllDirectories)
+            Dim Target As String = Spell & f.Substring(TestSpell.Length)
             Directory.CreateDirectory(Path.GetDirectoryName(Target))
             File.Copy(f, Target)
         Next
