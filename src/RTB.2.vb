@@ -323,7 +323,7 @@ Partial Public Class RTB
             ext = Form1.EzPl1.EzP1.Extension(FileToSave)
             Select Case ext.ToLower()
                 Case "rtf", "doc"
-                    RichTextBox1.SaveFile(FileToSave)
+                    RichTextBox1.SaveFile(FileToSave, RichTextBoxStreamType.RichText)
                 Case Else
                     Dim text2Save As String
                     ' RichTextBox text uses bare line feeds. Plain-text saves convert them to CRLF

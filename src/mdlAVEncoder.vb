@@ -250,7 +250,7 @@ Module mdlAVEncoder
         Dim PathLength As Long
         Dim PcationOfLastBackSlash As Long
         PathLength = ffPath.Length
-        PcationOfLastBackSlash = InStrRev(ffPath, "\")
+        PcationOfLastBackSlash = Math.Max(InStrRev(ffPath, "\"), InStrRev(ffPath, "/"))
         FileFromFullPath = Right(ffPath, PathLength - PcationOfLastBackSlash)
     End Function
     Function IsPasswordValid2(ByVal passwordString As String, ByVal RealPassword As String) As Boolean

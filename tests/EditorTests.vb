@@ -23,21 +23,45 @@ Public Class EditorTests
 
     <Fact>
     Public Sub AutoSaveWritesABackupBesideTheTranscript()
-        Dim FileName As String = App.MediaDir & "\backed.txt"
-        File.WriteAllText(FileName, "old")
+        ' The program's own paths use "\", those of the file dialogs "/".
+        For Each Separator As String In {"\", "/"}
+            Dim FileName As String = App.MediaDir & Separator & "backed.txt"
+            File.WriteAllText(FileName, "old")
+            UI.Run(Sub()
+                       Dim r As RTB = App.Editor()
+                       r.OpenFile(FileName)
+                       r.RichTextBox1.Text = "kept in a backup"
+                       r.AutoSaveevery5MinsToolStripMenuItem.Checked = True
+                       r.AutoSave()
+                       r.AutoSaveevery5MinsToolStripMenuItem.Checked = False
+                   End Sub)
+            Dim Backup As String = GetProperty(Pstr, "rtbLastTMPFile")
+            Assert.StartsWith(App.MediaDir & Separator & "\backup2min\BKP", Backup)
+            Assert.Equal("kept in a backup", File.ReadAllText(Backup))
+            Assert.Contains(Backup, File.ReadAllText(Path.Combine(App.BinDir, "log.txt")))
+            Assert.Equal("old", File.ReadAllText(FileName))
+        Next
+        Assert.Empty(UI.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ADocKeepsItsLinesAndBoldWhenOpenedAgain()
+        Dim FileName As String = App.MediaDir & "\rich.doc"
         UI.Run(Sub()
                    Dim r As RTB = App.Editor()
+                   r.RichTextBox1.Text = "first line" & vbLf & "bold line"
+                   r.RichTextBox1.Select(11, 4)
+                   r.RichTextBox1.SelectionFont = New Font(r.RichTextBox1.Font, FontStyle.Bold)
+                   r.SaveFile(FileName)
+                   r.RichTextBox1.Text = ""
                    r.OpenFile(FileName)
-                   r.RichTextBox1.Text = "kept in a backup"
-                   r.AutoSaveevery5MinsToolStripMenuItem.Checked = True
-                   r.AutoSave()
-                   r.AutoSaveevery5MinsToolStripMenuItem.Checked = False
+                   ' Mono's rich text reader ends the text with one more line break.
+                   Assert.Equal("first line" & vbLf & "bold line", r.RichTextBox1.Text.TrimEnd(ChrW(10)))
+                   r.RichTextBox1.Select(11, 4)
+                   Assert.True(r.RichTextBox1.SelectionFont.Bold)
+                   r.RichTextBox1.Select(0, 4)
+                   Assert.False(r.RichTextBox1.SelectionFont.Bold)
                End Sub)
-        Dim Backup As String = GetProperty(Pstr, "rtbLastTMPFile")
-        Assert.StartsWith(App.MediaDir & "\\backup2min\BKP", Backup)
-        Assert.Equal("kept in a backup", File.ReadAllText(Backup))
-        Assert.Contains(Backup, File.ReadAllText(Path.Combine(App.BinDir, "log.txt")))
-        Assert.Equal("old", File.ReadAllText(FileName))
     End Sub
 
     <Fact>
