@@ -162,7 +162,6 @@ Partial Public Class RTB
 
     Private Sub AutoSaveevery5MinsToolStripMenuItem_CheckStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles AutoSaveevery5MinsToolStripMenuItem.CheckStateChanged
         tmrAutoSave.Enabled = AutoSaveevery5MinsToolStripMenuItem.Checked
-        mdlProperties.Pstr = mdlProperties.SetProperty(mdlProperties.Pstr, "AutoSave", AutoSaveevery5MinsToolStripMenuItem.Checked, False)
 
     End Sub
 
@@ -396,8 +395,9 @@ Partial Public Class RTB
     End Sub
 
     Private Sub AutoSaveevery5MinsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AutoSaveevery5MinsToolStripMenuItem.Click
-        ' This toggle raises CheckStateChanged, which sets the timer and stores the setting.
+        ' This toggle raises CheckStateChanged, which sets the timer; the setting is stored here.
         AutoSaveevery5MinsToolStripMenuItem.Checked = Not AutoSaveevery5MinsToolStripMenuItem.Checked
+        mdlProperties.Pstr = mdlProperties.SetProperty(mdlProperties.Pstr, "AutoSave", AutoSaveevery5MinsToolStripMenuItem.Checked, False)
     End Sub
 
     Private Sub SubTitleWithCtrlGToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SubTitleWithCtrlGToolStripMenuItem.Click
@@ -478,6 +478,10 @@ Partial Public Class RTB
         Dim a As String = "Words: " & WordCount(RichTextBox1.Text)
         ' The count is inserted at the caret and replaces any selection.
         RichTextBox1.SelectedText = a
+    End Sub
+
+    Private Sub Add1MinuteToTinyFilesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Add1MinuteToTinyFilesToolStripMenuItem.Click
+        mdlProperties.Pstr = mdlProperties.SetProperty(mdlProperties.Pstr, "add-1-minute-to-tiny-files", Add1MinuteToTinyFilesToolStripMenuItem.CheckState, True)
     End Sub
 
     Private Sub EnglishSpellCheckToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EnglishSpellCheckToolStripMenuItem.Click
