@@ -303,7 +303,10 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
                 Dim Dur As Integer
                 Dur = Duration
                 Label2.Text = SecToMS(Dur)
+                ' The bar re-applies its value when the maximum changes; that is no user's seek.
+                Tst = True
                 UserControl11.MaxVal = Dur
+                Tst = False
 
                 Timer1.Enabled = True
         End Select
@@ -327,6 +330,18 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
 
     Private Sub Wmp1_EndOfStream() Handles Wmp1.EndOfStream
         RaiseEvent EndOfStream()
+    End Sub
+
+    Private Sub Wmp1_Clck() Handles Wmp1.Clck
+        RaiseEvent Clck()
+    End Sub
+
+    Private Sub Wmp1_MouseMve() Handles Wmp1.MouseMve
+        RaiseEvent MouseMve()
+    End Sub
+
+    Private Sub Wmp1_GotFocs(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wmp1.GotFocs
+        RaiseEvent GotFocs(sender, e)
     End Sub
 
     Private Sub Label1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label1.TextChanged

@@ -41,6 +41,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub AutoSaveAndAdd1MinuteComeBackAsLeft()
+        UI.Run(Sub()
+                   Dim r As RTB = App.Main().EzPl1.Rtb1
+                   If r.AutoSaveevery5MinsToolStripMenuItem.Checked Then r.AutoSaveevery5MinsToolStripMenuItem.PerformClick()
+                   If Not r.Add1MinuteToTinyFilesToolStripMenuItem.Checked Then r.Add1MinuteToTinyFilesToolStripMenuItem.PerformClick()
+                   App.Main().Close()
+               End Sub)
+        UI.Run(Sub()
+                   Dim r As RTB = App.Main().EzPl1.Rtb1
+                   Assert.False(r.AutoSaveevery5MinsToolStripMenuItem.Checked)
+                   Assert.True(r.Add1MinuteToTinyFilesToolStripMenuItem.Checked)
+                   r.Add1MinuteToTinyFilesToolStripMenuItem.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EnterOnAFolderListsItsRecordings()
         Directory.CreateDirectory(Path.Combine(App.MediaDir, "sub"))
         App.WriteWav(Path.Combine(App.MediaDir, "sub", "c.wav"), 5)
@@ -115,6 +131,19 @@ Public Class MainWindowTests
                    UI.Key(f.EzPl1.Panel1, Keys.Escape)
                    Assert.False(f.CurrentStudyMode)
                    Assert.Equal(f.FileListBox1.Left, f.EzPl1.Width)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AClickOnThePlayerEntersAndLeavesStudyMode()
+        UI.Run(Sub()
+                   Dim f As Form1 = App.Main()
+                   Dim Player As Control = f.EzPl1.EzP1.Wmp1.AxWindowsMediaPlayer1
+                   Dim Click As MethodInfo = GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+                   Click.Invoke(Player, {EventArgs.Empty})
+                   Assert.True(f.CurrentStudyMode)
+                   Click.Invoke(Player, {EventArgs.Empty})
+                   Assert.False(f.CurrentStudyMode)
                End Sub)
     End Sub
 

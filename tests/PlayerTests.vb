@@ -46,6 +46,22 @@ Public Class PlayerTests
     End Sub
 
     <Fact>
+    Public Sub ANewFileOfAnotherLengthStartsAtZero()
+        UI.Run(Sub()
+                   Dim f As Form1 = Load("a.wav")
+                   f.EzPl1.EzP1.Play()
+                   f.EzPl1.EzP1.CurPos = 15
+                   UI.Pump(700)
+                   f.FileListBox1.SelectedIndex = f.FileListBox1.Items.IndexOf("b.wav")
+                   UI.Key(f.FileListBox1, Keys.Enter)
+                   Assert.Equal(EzP.PlyState.Playing, f.EzPl1.EzP1.PlayState)
+                   Assert.Equal(30L, f.EzPl1.EzP1.UserControl11.MaxVal)
+                   Assert.True(f.EzPl1.EzP1.CurPos < 2)
+                   f.EzPl1.EzP1.Pause()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AtTheEndOfAFilePlayAllMovesToTheNext()
         UI.Run(Sub()
                    Dim f As Form1 = Load("a.wav")
