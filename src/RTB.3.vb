@@ -324,6 +324,7 @@ Partial Public Class RTB
 
     Private Sub RepeatToolStripMenuItem_CheckStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RepeatToolStripMenuItem.CheckStateChanged
         If RepeatToolStripMenuItem.Checked = True AndAlso AlreadyActivated = False Then
+            RepeatToolStripMenuItem.Checked = False
             MsgBox("This feature is not free" + vbCrLf + "این قابلیت رایگان نیست. نسخه طلایی را فعال کنید")
             Exit Sub
         End If

@@ -43,10 +43,16 @@ Public Class ActivationTests
                    r.JalaliDateToolStripMenuItem1.PerformClick()
                    r.SendThisScriptToEditorsF11ToolStripMenuItem.PerformClick()
                    r.TimingToolStripMenuItem.Checked = True
+                   r.RepeatToolStripMenuItem.PerformClick()
                    Assert.Equal("", r.RichTextBox1.Text)
                    Assert.False(r.TimingToolStripMenuItem.Checked)
-                   Assert.Equal(3, UI.Messages.Count)
+                   Assert.False(r.RepeatToolStripMenuItem.Checked)
+                   Assert.Equal(4, UI.Messages.Count)
                    Assert.All(UI.Messages, Sub(m) Assert.Contains("not", m))
+                   r.RichTextBox1.Text = "repeat me"
+                   r.RichTextBox1.SelectionStart = r.RichTextBox1.TextLength
+                   UI.Key(r.RichTextBox1, Keys.Control Or Keys.D3)
+                   Assert.Equal(r.RichTextBox1.Text.IndexOf("repeat me"), r.RichTextBox1.Text.LastIndexOf("repeat me"))
                End Sub)
     End Sub
 End Class
