@@ -326,7 +326,7 @@ Public Class frmWordAnalyzer
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Timer1.Enabled = False
         AxWindowsMediaPlayer1.URL = "\sounds\complete.wav"
-        Dim T As Integer = Form1.EzPl1.Rtb1.WordCount(FinalString)
+        Dim T As Integer = Form1.EzPl1.Rtb1.WordCount(Replace(FinalString, vbCr, ""))
         MsgBox("Words before Starting: " & WordsArray.TotalWords & vbCrLf & "Words after removing duplicates: " & T)
 
     End Sub

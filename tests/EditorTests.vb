@@ -93,6 +93,26 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub WordAnalyzerReportsAsManyWordsAsItsDictionaryHolds()
+        Dim Folder As String = Path.Combine(App.MediaDir, "words")
+        Directory.CreateDirectory(Folder)
+        File.WriteAllText(Path.Combine(Folder, "one.txt"), "the cat and the dog" & vbCrLf & "a cat")
+        File.WriteAllText(Path.Combine(Folder, "two.txt"), "the bird, and the fish.")
+        UI.Run(Sub()
+                   Pstr = SetProperty(Pstr, "InitialFolder", Folder)
+                   App.Editor().WordAnalyzerToolStripMenuItem.PerformClick()
+                   Dim w As frmWordAnalyzer = Global.EZTranscribe.My.MyProject.Forms.frmWordAnalyzer
+                   w.btnWordCount.PerformClick()
+                   w.btnWordAnalyzerr.PerformClick()
+                   Assert.True(PumpUntil(Function() UI.Messages.Count = 2))
+                   w.Close()
+               End Sub)
+        Dim Words As Integer = File.ReadAllLines(Path.Combine(Folder, "000-AllDictionaries.txt")).Count(Function(l) l <> "")
+        Assert.Equal(7, Words)
+        Assert.Equal("Words before Starting: 12" & vbCrLf & "Words after removing duplicates: " & Words, UI.Messages(1))
+    End Sub
+
+    <Fact>
     Public Sub TimeInsertsShowThePositionAndTheDuration()
         UI.Run(Sub()
                    Dim f As Form1 = PlayerTests.Load("a.wav")
