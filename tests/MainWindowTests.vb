@@ -44,8 +44,11 @@ Public Class MainWindowTests
     Public Sub AutoSaveAndAdd1MinuteComeBackAsLeft()
         UI.Run(Sub()
                    Dim r As RTB = App.Main().EzPl1.Rtb1
-                   If r.AutoSaveevery5MinsToolStripMenuItem.Checked Then r.AutoSaveevery5MinsToolStripMenuItem.PerformClick()
-                   If Not r.Add1MinuteToTinyFilesToolStripMenuItem.Checked Then r.Add1MinuteToTinyFilesToolStripMenuItem.PerformClick()
+                   ' Each is left by the user's click, from the other state.
+                   r.AutoSaveevery5MinsToolStripMenuItem.Checked = True
+                   r.AutoSaveevery5MinsToolStripMenuItem.PerformClick()
+                   r.Add1MinuteToTinyFilesToolStripMenuItem.Checked = False
+                   r.Add1MinuteToTinyFilesToolStripMenuItem.PerformClick()
                    App.Main().Close()
                End Sub)
         UI.Run(Sub()
