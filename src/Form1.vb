@@ -58,14 +58,14 @@ Public Class Form1
     ''' <remarks></remarks>
     Public Sub sPlay(ByVal sFileName As String)
         ' A sound plays only when the Speech property is true. The file is looked up in the
-        ' "sounds" folder, relative to the working folder. Errors are ignored so feedback never
+        ' "sounds" folder, in the program's folder. Errors are ignored so feedback never
         ' interrupts work. A new Audio.Play call replaces the sound already playing.
         Try
             Dim Speak = True
             Dim ss2 As String = GetProperty(Pstr, "Speech")
             Speak = CBool2(ss2)
             If Speak = True Then
-                My.Computer.Audio.Play("sounds\" & sFileName)
+                My.Computer.Audio.Play(My.Application.Info.DirectoryPath & "\sounds\" & sFileName)
             End If
         Catch ex As Exception
         End Try

@@ -60,6 +60,30 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub WithFeedbackWithSoundTheListsAndThePanelKeysLeaveItRunning()
+        UI.Run(Sub()
+                   App.Main().EzPl1.Rtb1.FeedbackWithSoundToolStripMenuItem.PerformClick()
+                   App.Main().Close()
+               End Sub)
+        ' The item stores its CheckState, which reads back as True.
+        Assert.True(CBool2(GetProperty(File.ReadAllText(PropertiesFile), "Speech")))
+        UI.Run(Sub()
+                   Dim f As Form1 = App.Main()
+                   Assert.True(f.EzPl1.Rtb1.FeedbackWithSoundToolStripMenuItem.Checked)
+                   For Each List As Control In {f.DriveListBox1, f.DirListBox1, f.FileListBox1}
+                       List.Focus()
+                       UI.Pump(300)
+                   Next
+                   UI.Key(f.EzPl1.Panel1, Keys.Up)
+                   UI.Key(f.EzPl1.Panel1, Keys.Down)
+                   UI.Pump(300)
+                   ' The editor left visible by other tests brought back study mode.
+                   UI.Key(f.EzPl1.Panel1, Keys.Escape)
+                   f.EzPl1.Rtb1.FeedbackWithSoundToolStripMenuItem.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EnterOnAFolderListsItsRecordings()
         Directory.CreateDirectory(Path.Combine(App.MediaDir, "sub"))
         App.WriteWav(Path.Combine(App.MediaDir, "sub", "c.wav"), 5)
