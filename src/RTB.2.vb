@@ -29,7 +29,7 @@ Partial Public Class RTB
                 Case Else
                     Dim fileText As String
                     fileText = File.ReadAllText(FileName)
-                    RichTextBox1.Text = fileText
+                    RichTextBox1.Text = Strings.Replace(fileText, vbCrLf, vbLf)
             End Select
 
 

@@ -7,7 +7,7 @@ Public Class EditorTests
     <Fact>
     Public Sub OpenAndSaveATranscript()
         Dim FileName As String = App.MediaDir & "\open.txt"
-        File.WriteAllText(FileName, "first line" & vbLf & "second line")
+        File.WriteAllText(FileName, "first line" & vbCrLf & "second line")
         UI.Run(Sub()
                    Dim r As RTB = App.Editor()
                    r.OpenFile(FileName)
@@ -17,6 +17,9 @@ Public Class EditorTests
                    r.SaveToolStripMenuItem.PerformClick()
                    Assert.True(r.LastChangesSaved)
                    Assert.Equal(FileName, GetProperty(Pstr, "rtbLastFile"))
+                   ' Opened and saved again, the CR LF line ends stay as they are.
+                   r.OpenFile(FileName)
+                   r.SaveFile()
                End Sub)
         Assert.Equal("first line" & vbCrLf & "second line" & vbCrLf & "third line", File.ReadAllText(FileName))
     End Sub
