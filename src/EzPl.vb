@@ -111,7 +111,7 @@ Public Class EzPl
             ' ScreenModeChanged is raised only when the value actually changes.
             If Not lblAutoHide.Text = value.ToString Then
                 lblAutoHide.Text = value
-                RaiseEvent ScreenModeChanged(Val(value))
+                RaiseEvent ScreenModeChanged(If(value, ScreenMode.FullWindow, ScreenMode.Normal))
             End If
 
             ' Setting False does not stop the timer here; tmrFullWindow_Tick stops it on its next
@@ -131,6 +131,7 @@ Public Class EzPl
         If EzP1.IsDurationValid Then
             Dim step2 As Single
             step2 = Panel1.pStep
+            LastPos2 = EzP1.CurPos
 
             Select Case KeyCode
                 Case Keys.Left
@@ -692,13 +693,16 @@ Public Class EzPl
             Prev1 = Math.Max(PrevM, PrevA)
         End If
         ' Backs off 10 seconds so the resumed audio has some lead-in, e.g. 125 becomes 115.
-        ' Positions of 10 or less are left as they are.
+        ' Positions of 10 or less are left as they are. BackOff keeps what was taken off.
+        BackOff = 0
         If Prev1 > 10 Then
             Prev1 = Prev1 - 10
+            BackOff = 10
         End If
         tmrRestorePos.Enabled = True
     End Sub
     Public PlayTheFile As Boolean
+    Private BackOff As Long
     Public Sub CtrlEnter(ByVal e As KeyEventArgs)
         Dim UUg As Integer
         UUg = EzP1.Wmp1.AxWindowsMediaPlayer1.playState
@@ -830,10 +834,10 @@ Public Class EzPl
             EzP1.CurPos = Prev1
             ' The colon after Else keeps PlayTheFile = False inside the Else branch, so the flag
             ' is cleared only when playback continues. Without it, the restored file is paused at
-            ' Prev1. With it, the 10 seconds taken off in RestoreLastPosition are added back and
+            ' Prev1. With it, the seconds taken off in RestoreLastPosition are added back and
             ' playback goes on. Example: saved 125, Prev1 115, seek to 115, then to 125 while
             ' playing.
-            If Not PlayTheFile Then EzP1.Pause() Else EzP1.CurPos += 10 : PlayTheFile = False
+            If Not PlayTheFile Then EzP1.Pause() Else EzP1.CurPos += BackOff : PlayTheFile = False
         Else
             ' The seek has held once CurPos reaches Prev1, so the timer stops. The current
             ' position and file are recorded so the next restore uses them instead of the saved

@@ -497,7 +497,7 @@ Public Class Form1
 
             ' The saved index is applied only while it is inside the current list.
             If FileListBox1.Items.Count > CInt(Val(LastFileIndex)) Then
-                FileListBox1.SelectedIndex = LastFileIndex
+                FileListBox1.SelectedIndex = CInt(Val(LastFileIndex))
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -535,10 +535,10 @@ Public Class Form1
     Public Sub RLP3(ByVal p As String)
         Try
             Dim lStep = GetProperty(p, "LastStep")
-            ' Stored values below 1 fall back to step 7, interval 15 and delay 4. A value outside
-            ' a NumericUpDown's range throws, and the remaining settings in this method are
+            ' Stored values below 1, or none, fall back to step 7, interval 15 and delay 4. A value
+            ' outside a NumericUpDown's range throws, and the remaining settings in this method are
             ' skipped.
-            If lStep <= 0 Then lStep = 7
+            If Val(lStep) <= 0 Then lStep = 7
             EzPl1.txtStep.Text = lStep
             EzPl1.Panel1.pStep = lStep
 
@@ -577,7 +577,7 @@ Public Class Form1
             ' Each stored key sets one menu check, in this order. The first exception stops the
             ' options after it.
             Dim Tmp = GetProperty(p, "Baghdadi")
-            EzPl1.Rtb1.ZalsatraToolStripMenuItem.Checked = CBool(Tmp)
+            EzPl1.Rtb1.ZalsatraToolStripMenuItem.Checked = CBool2(Tmp)
 
             Tmp = GetProperty(p, "Repeat")
             EzPl1.Rtb1.RepeatToolStripMenuItem.Checked = CBool2(Tmp)
@@ -1274,6 +1274,8 @@ Public Class Form1
                                     Exit Sub
                                 End If
                             End If
+                            ' Back to the root's list, which the next index counts in.
+                            DirListBox1.Path = DriveListBox1.Drive & "\"
 
 30:
                         Next
@@ -1288,7 +1290,7 @@ Public Class Form1
             DriveListBox1.Drive = AppDrive
             DirListBox1.Path = AppPath
 
-            If TmpIndex > 0 Then
+            If TmpIndex >= 0 Then
                 FileListBox1.SelectedIndex = TmpIndex
             End If
 

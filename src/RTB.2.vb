@@ -214,6 +214,8 @@ Partial Public Class RTB
         cName = Strings.Replace(cName.ToLower, ": ", ":")
 
         Dim nv() As String = Split(cName, ":")
+        ' A name without a colon and value is no pair, and is ignored like an empty entry.
+        If UBound(nv) < 1 Then Exit Sub
         nv(0) = Trim(nv(0))
         nv(1) = Trim(nv(1))
         Try
@@ -357,7 +359,8 @@ Partial Public Class RTB
 
     End Sub
     Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-        AxWindowsMediaPlayer1.URL = "alert.wav"
+        ' The player is a control, so it is handed the sound on the thread that made it.
+        Me.Invoke(New MethodInvoker(Sub() AxWindowsMediaPlayer1.URL = "alert.wav"))
     End Sub
 
     Private Sub TMITimingDelay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMITimingDelay.Click

@@ -22,7 +22,7 @@ Partial Public Class RTB
                     ' characters and the tail from position 50000 on, dropping the middle 48000.
                     ' Only keys in the kept parts survive.
                     If PropertiesText.Length > 100000 Then
-                        Dim SecondSegment As String = Strings.Mid(PropertiesText, 50000, PropertiesText.Length - 50000)
+                        Dim SecondSegment As String = Strings.Mid(PropertiesText, 50000)
                         PropertiesText = FirstSegment + vbCrLf + SecondSegment
                     End If
                     ' Val returns 0 for a missing key, so a new log starts every counter at 1.

@@ -61,10 +61,13 @@ Partial Public Class RTB
                     End If
                 End If
             End If
-            ' Val turns empty or non-numeric input into 0, and Int drops any fraction, so 12.7 is
-            ' stored as 12.
-            Price2 = Int(Val(InputBox("Please Enter hourly Price", "Price", CStr(Price2))))
-            Pstr = SetProperty(Pstr, "HourPrice", Price2, True)
+            ' Cancel or empty input keeps the stored price. Val turns non-numeric input into 0, and
+            ' Int drops any fraction, so 12.7 is stored as 12.
+            Dim Answer As String = InputBox("Please Enter hourly Price", "Price", CStr(Price2))
+            If Answer <> "" Then
+                Price2 = Int(Val(Answer))
+                Pstr = SetProperty(Pstr, "HourPrice", Price2, True)
+            End If
             Refresh2()
         Catch ex As Exception
             MsgBox("Hourly Price error: " + ex.Message)
@@ -112,9 +115,10 @@ Partial Public Class RTB
             Return
         End If
 
-        ' Same parsing as the hourly price: text that is empty or not a number becomes 0, and
-        ' fractions are dropped.
-        P2 = Int(Val(InputBox("Enter Number of Voice Shift", "Shift", CStr(P2))))
+        ' Same parsing as the hourly price: Cancel or empty input keeps the shift, text that is not
+        ' a number becomes 0, and fractions are dropped.
+        Dim Answer As String = InputBox("Enter Number of Voice Shift", "Shift", CStr(P2))
+        If Answer <> "" Then P2 = Int(Val(Answer))
         Refresh2()
     End Sub
     Private Sub TotalMinutesToolStrip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TotalMinutesToolStrip.Click

@@ -684,7 +684,7 @@ Partial Class RTB
         '
         'SaveFileDialog1
         '
-        Me.SaveFileDialog1.DefaultExt = "*.Doc"
+        Me.SaveFileDialog1.DefaultExt = "Doc"
         Me.SaveFileDialog1.FileName = "Alaki"
         Me.SaveFileDialog1.Title = "Save As"
         '

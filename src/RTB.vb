@@ -371,7 +371,7 @@ Partial Public Class RTB
                                 ' a 0-based SelectionStart points at the character just after it.
                                 ' With no line feed it is 0 and the copy starts at the top of the
                                 ' text.
-                                X = InStrRev(.Text, vbLf, .SelectionStart)
+                                X = InStrRev(.Text.Substring(0, .SelectionStart), vbLf)
                                 Y = .SelectionStart - X
                                 Z = .SelectionStart
                                 .SelectionStart = X

@@ -33,9 +33,9 @@ Public Class UserControl1
             Dim MinV As Object = Val(Label1.Text)
             Dim MaxV As Object = Val(Label2.Text)
             Dim Press As Object = MaxV - MinV
-            ' The cursor width is the track width scaled by value over the range: track 339 - 27 =
-            ' 312, range 100 and value 50 give 156.
-            PictureBox2.Width = (EOF * value) / Press
+            ' The cursor width is the track width scaled by the value's share of the range: track
+            ' 339 - 27 = 312, range 0 to 100 and value 50 give 156.
+            PictureBox2.Width = (EOF * (value - MinV)) / Press
             RaiseEvent ValChanged(value)
         End Set
     End Property
@@ -46,7 +46,7 @@ Public Class UserControl1
         End Get
         Set(ByVal value As Long)
             ' Keeps the minimum between 0 and one below the maximum.
-            If value > Val(Label2.Text) Then
+            If value >= Val(Label2.Text) Then
                 value = Val(Label2.Text) - 1
             End If
             If value < 0 Then
@@ -148,8 +148,8 @@ Public Class UserControl1
             Dim MaxV As Double = Val(Label2.Text)
             Dim Press As Object = MaxV - MinV
             ' e.X is measured from the cursor's own left edge, which is where the track starts: x
-            ' 78 on a 312 track with range 100 gives 25.
-            Me.CurrentValue = (Press * e.X) / EOF
+            ' 78 on a 312 track with range 0 to 100 gives 25.
+            Me.CurrentValue = MinV + (Press * e.X) / EOF
 
         End If
 
@@ -164,8 +164,8 @@ Public Class UserControl1
             Dim MaxV As Double = Val(Label2.Text)
             Dim Press As Object = MaxV - MinV
             ' Removes the start button width to get the track offset: x 183 gives (183 - 27) * 100
-            ' / 312 = 50.
-            Me.CurrentValue = (Press * (e.X - PictureBox1.Width)) / EOF
+            ' / 312 = 50 on a range of 0 to 100.
+            Me.CurrentValue = MinV + (Press * (e.X - PictureBox1.Width)) / EOF
 
         End If
     End Sub

@@ -31,7 +31,7 @@ Public Class WMP
         Audio
         Video
     End Enum
-    Private AudioExtensions As String = "asf,wma,wm,asx,wax,wvx,wpl,Wmx,dvr-ms,wmd,mp2,mp3,mpa,mpe,mpv2,m3u,mid,midi,rmi,au,snd,wav,cda,ivf,wmz,wms,"
+    Private AudioExtensions As String = "asf,wma,wm,asx,wax,wvx,wpl,wmx,dvr-ms,wmd,mp2,mp3,mpa,mpe,mpv2,m3u,mid,midi,rmi,au,snd,wav,cda,ivf,wmz,wms,"
     Private VideoExtensions As String = "wmv,mpg,mpeg,avi,m1v,mov,dat,"
     ''' <summary>
     ''' Ext is expected without the leading dot: ".mp3" becomes ".mp3," which is in neither list, so
@@ -256,10 +256,13 @@ Public Class WMP
             RaiseEvent EndOfStream()
         End If
 
-        ' Undefined is reported as Stopped. Any other new state raises no PlayStateChanged.
+        ' Undefined and Stopped are reported as Stopped, but a stop is not when EndOfStream above
+        ' has already started playing again. Any other new state raises no PlayStateChanged.
         Select Case e.newState
             Case WMPLib.WMPPlayState.wmppsUndefined
                 RaiseEvent PlayStateChanged(PlyState.Stopped)
+            Case WMPLib.WMPPlayState.wmppsStopped
+                If AxWindowsMediaPlayer1.playState <> WMPLib.WMPPlayState.wmppsPlaying Then RaiseEvent PlayStateChanged(PlyState.Stopped)
             Case WMPLib.WMPPlayState.wmppsPlaying
                 RaiseEvent PlayStateChanged(PlyState.Playing)
             Case WMPLib.WMPPlayState.wmppsPaused

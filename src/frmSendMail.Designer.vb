@@ -47,7 +47,7 @@ Partial Class frmSendMail
         '
         'btnSendMail
         '
-        Me.btnSendMail.Location = New System.Drawing.Point(16, 350)
+        Me.btnSendMail.Location = New System.Drawing.Point(16, 226)
         Me.btnSendMail.Name = "btnSendMail"
         Me.btnSendMail.Size = New System.Drawing.Size(75, 23)
         Me.btnSendMail.TabIndex = 2
@@ -56,7 +56,7 @@ Partial Class frmSendMail
         '
         'btnClose
         '
-        Me.btnClose.Location = New System.Drawing.Point(110, 350)
+        Me.btnClose.Location = New System.Drawing.Point(110, 226)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(75, 23)
         Me.btnClose.TabIndex = 3

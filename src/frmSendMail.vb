@@ -27,9 +27,8 @@ Public Class frmSendMail
                         MSM.SendMailSubject = .FF
                     End If
                     SentToAddresses = ""
-                    ' This tests the item count, not the checked count, so with nothing checked an
-                    ' empty list is stored and sent.
-                    If CheckedListBox1.Items.Count > 0 Then
+                    ' With no editor checked, nothing is stored or sent.
+                    If CheckedListBox1.CheckedItems.Count > 0 Then
                         For i = 0 To CheckedListBox1.Items.Count - 1
                             If CheckedListBox1.GetItemChecked(i) Then
                                 ' Each checked item gets a trailing comma, e.g. "a@x,b@y,".
@@ -64,9 +63,9 @@ Public Class frmSendMail
             For i = 2 To dirs.Length - 1
                 If dirs(i).Length > 3 And Strings.Left(dirs(i), 1) <> "#" Then
                     Dim itemIndex As Integer = CheckedListBox1.Items.Add(dirs(i))
-                    ' This is a substring test, so an editor is pre-checked whenever its line
-                    ' appears anywhere in the saved list.
-                    If InStr(ed, dirs(i)) > 0 Then
+                    ' The saved list is "a@x,b@y,", so an editor is pre-checked only when its
+                    ' whole address is one of its entries.
+                    If InStr("," & ed, "," & dirs(i) & ",") > 0 Then
                         CheckedListBox1.SetItemChecked(itemIndex, True)
                     End If
                 End If

@@ -66,8 +66,11 @@ Public Class frmWordAnalyzer
                     WordsArray.NewWords += 1
                 End If
                 ' Removes the later copies of this word from the rest of the line, so each call
-                ' lists a word at most once.
-                strLine = Replace(strLine, " " + strWord + " ", " ")
+                ' lists a word at most once. Copies in a row share their spaces, and one pass
+                ' takes only every other one, so it repeats.
+                Do While InStr(strLine, " " + strWord + " ") > 0
+                    strLine = Replace(strLine, " " + strWord + " ", " ")
+                Loop
             End While
 
         Catch ex As Exception
@@ -197,7 +200,7 @@ Public Class frmWordAnalyzer
                     WordsCount(i) = Form1.EzPl1.Rtb1.WordCount(FileStr(i))
                     TotalWords += WordsCount(i)
 
-                    If (FilesNumber Mod 5 = 0) Then
+                    If (i Mod 5 = 0) Then
                         AxWindowsMediaPlayer1.URL = "group.wav"
                         ' Example: i = 3 of 10 files gives 30.
                         ProgressBar1.Value = (i / FilesNumber) * 100
@@ -222,6 +225,8 @@ Public Class frmWordAnalyzer
 
     Private Sub btnWordAnalyzerr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWordAnalyzerr.Click
         Dim FilesNumber As Integer = FileListBox1.Items.Count
+        ' A click while the analysis runs does nothing.
+        If BackgroundWorker1.IsBusy Then Exit Sub
         If FilesNumber > 0 Then
             ' The timer updates progress every 5 seconds and is stopped in RunWorkerCompleted.
             Timer1.Enabled = True
@@ -259,6 +264,7 @@ Public Class frmWordAnalyzer
         Dim R1, R2 As String
         Dim temp As String
         Try
+            WordsArray.NewWords = 0
             ' FI is a form field so Timer1_Tick can read which file is being processed.
             For FI = 0 To WordsArray.FileString.Length - 1
                 Dim i As Integer = FI
@@ -301,6 +307,8 @@ Public Class frmWordAnalyzer
             FinalString = temp
         Catch ex As Exception
             MsgBox("Analyze Words:" + ex.Message)
+            ' Handed on as the run's error, so no results are reported for it.
+            Throw
         End Try
     End Sub
 
@@ -325,6 +333,7 @@ Public Class frmWordAnalyzer
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Timer1.Enabled = False
+        If e.Error IsNot Nothing Then Exit Sub
         AxWindowsMediaPlayer1.URL = "\sounds\complete.wav"
         Dim T As Integer = Form1.EzPl1.Rtb1.WordCount(Replace(FinalString, vbCr, ""))
         MsgBox("Words before Starting: " & WordsArray.TotalWords & vbCrLf & "Words after removing duplicates: " & T)

@@ -17,8 +17,9 @@ Module mdlDatabase
 
     Function FindRow(ByVal FindObject As Object, ByVal TableNumber As TBLsList, ByVal ColumName As String) As Integer
         Dim DvRows() As DataRow
+        ' Text is quoted, with its own quotes doubled, so it is read as a value and not a column.
         If (Not (IsNumeric(FindObject))) Then
-            FindObject = FindObject.ToString.ToLower
+            FindObject = "'" & Replace(FindObject.ToString.ToLower, "'", "''") & "'"
         End If
         DvRows = DS.Tables(TableNumber).Select(ColumName & " = " & FindObject)
         FindRow = DvRows.Length
@@ -40,8 +41,9 @@ Module mdlDatabase
                 Ar(cr) = DS.Tables(TableNumber).Rows(cr).Item(ColumnName)
             Next
         Catch ex As Exception
-            Ar(cr) = DS.Tables(TableNumber).Rows(cr).Item("id")
-            MsgBox("Table: " & TableNumber.ToString & "Column: " & ColumnName & " RowNumber: " & cr & " ID: " & Ar(cr) & " : " & ex.Message)
+            ' With no rows sized, as for a missing table, there is no row to name.
+            If cr < Ar.Length Then Ar(cr) = DS.Tables(TableNumber).Rows(cr).Item("id")
+            MsgBox("Table: " & TableNumber.ToString & "Column: " & ColumnName & " RowNumber: " & cr & " ID: " & If(cr < Ar.Length, Ar(cr), "") & " : " & ex.Message)
             End
         End Try
         ColumnToArray = Ar
@@ -58,8 +60,8 @@ Module mdlDatabase
 
     End Function
     Function FillDataset() As Boolean
+        Dim odbCon As New System.Data.OleDb.OleDbConnection
         Try
-            Dim odbCon As New System.Data.OleDb.OleDbConnection
             Dim odbAdapter As System.Data.OleDb.OleDbDataAdapter
             Dim strConnectionString As String
             Dim ConnectionUsed As String
@@ -86,6 +88,7 @@ Module mdlDatabase
             odbCon.Close()
             FillDataset = True
         Catch ex As Exception
+            odbCon.Close()
             MsgBox(ex.Message)
             FillDataset = False
         End Try

@@ -481,7 +481,9 @@ Module mdlEZCorrect
         G3SpaceAfterPunctuations.T1 = Replace(G3SpaceAfterPunctuations.T1, " """ & " ", """" & " ")
         G3SpaceAfterPunctuations.T1 = Replace(G3SpaceAfterPunctuations.T1, " """ & "?", """" & "?")
         G3SpaceAfterPunctuations.T1 = Replace(G3SpaceAfterPunctuations.T1, " """ & "!", """" & "!")
-        G3SpaceAfterPunctuations = CorrectTimes(G3SpaceAfterPunctuations)
+        ' Only the text is taken from CorrectTimes, which returns N as 0, so this stage keeps its
+        ' count.
+        G3SpaceAfterPunctuations.T1 = CorrectTimes(G3SpaceAfterPunctuations).T1
     End Function
 
     ''' <summary>
@@ -564,8 +566,9 @@ Module mdlEZCorrect
     End Function
 
     ''' <summary>
-    ''' Each row is split on tabs and one column is kept. An empty file gives an empty array,
-    ''' and an unreadable file gives Nothing.
+    ''' Each row is split on tabs and one column is kept. Rows without a tab, such as blank lines,
+    ''' are skipped for every column alike, so the columns of one file stay paired by index. An
+    ''' empty file gives an empty array, and an unreadable file gives Nothing.
     ''' </summary>
     Public Function ParseCSV(ByVal FilePathAndName As String, Optional ByVal ColumnIndex As Integer = 0) As String()
         'ColumnIndex: 0=First column, 1=Second column etc.
@@ -573,7 +576,7 @@ Module mdlEZCorrect
         Dim ColumnArray() As String = Nothing
         Dim CurrentRow() As String
         Try
-            Rows = File.ReadAllLines(FilePathAndName)
+            Rows = File.ReadAllLines(FilePathAndName).Where(Function(Row) InStr(Row, vbTab) > 0).ToArray()
             ReDim ColumnArray(Rows.Length - 1)
             For i = 0 To Rows.Length - 1
                 CurrentRow = Split(Rows(i), vbTab)

@@ -290,7 +290,7 @@ Module mdlRuzShomar
         Dif = DateDifShamsi(s(0), s(1), s(2), stmYear, stmMonth, stmDay)
         ' A negative Dif moves back from the Gregorian reference date, so dates before it need no
         ' special case.
-        Result = DateAndTime.DateAdd("d", Dif, TarikheMabna(0))
+        Result = DateAndTime.DateAdd("d", Dif, Date.Parse(TarikheMabna(0), Globalization.CultureInfo.InvariantCulture))
         RY = DateAndTime.Year(Result)
         RM = DateAndTime.Month(Result)
         RD = DateAndTime.Day(Result)
@@ -310,7 +310,7 @@ Module mdlRuzShomar
         g = Split(TarikheMabna(2), "-")
         s = Split(TarikheMabna(0), "/")
         Dif = DateDifGhamari(g(0), g(1), g(2), gtmYear, gtmMonth, gtmDay)
-        Result = DateAndTime.DateAdd("d", Dif, TarikheMabna(0))
+        Result = DateAndTime.DateAdd("d", Dif, Date.Parse(TarikheMabna(0), Globalization.CultureInfo.InvariantCulture))
         RY = DateAndTime.Year(Result)
         RM = DateAndTime.Month(Result)
         RD = DateAndTime.Day(Result)
@@ -387,10 +387,10 @@ Module mdlRuzShomar
         If mtsYear < 620 Then
             MiladiToShamsi = ""
         Else
-            tm = mtsMonth & "/" & mtsDay & "/" & mtsYear
-            ' tm is built month/day/year, the same order as TarikheMabna(0), so both strings are
-            ' read alike. d is negative for days before the reference date.
-            d = DateAndTime.DateDiff("d", TarikheMabna(0), tm)
+            tm = New Date(mtsYear, mtsMonth, mtsDay)
+            ' TarikheMabna(0) is written month/day/year, so it is read in the invariant culture,
+            ' whatever the machine's. d is negative for days before the reference date.
+            d = DateAndTime.DateDiff("d", Date.Parse(TarikheMabna(0), Globalization.CultureInfo.InvariantCulture), tm)
             s = Split(TarikheMabna(1), "-")
             MiladiToShamsi = AddToShamsi(s(0), s(1), s(2), d)
         End If
@@ -404,8 +404,8 @@ Module mdlRuzShomar
         If mtgYear < 570 Then
             MiladiToGhamari = ""
         Else
-            tm = mtgMonth & "/" & mtgDay & "/" & mtgYear
-            d = DateAndTime.DateDiff("d", TarikheMabna(0), tm)
+            tm = New Date(mtgYear, mtgMonth, mtgDay)
+            d = DateAndTime.DateDiff("d", Date.Parse(TarikheMabna(0), Globalization.CultureInfo.InvariantCulture), tm)
             s = Split(TarikheMabna(2), "-")
             MiladiToGhamari = AddToGhamari(s(0), s(1), s(2), d)
         End If

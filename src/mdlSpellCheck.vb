@@ -327,8 +327,8 @@ Module mdlSpellCheck
                 Dim N = PrevPunctuationPosition(a.TXT, a.StartOfWord - 1)
                 If a.StartOfWord - N > 2 Then
                     ' N = 1 may mean no punctuation was found, so the previous word then starts at
-                    ' 1.
-                    If N = 1 Then b.StartOfPrevWord = 1 Else b.StartOfPrevWord = N + 1
+                    ' 1, unless the character there is punctuation.
+                    If N = 1 And InStr(Punctuations, Mid(a.TXT, 1, 1)) = 0 Then b.StartOfPrevWord = 1 Else b.StartOfPrevWord = N + 1
                     txt = Mid(a.TXT, b.StartOfPrevWord, b.StartOfWord - b.StartOfPrevWord - 1)
                     b.HasPrevWord = True
                     b.PreviousWord = txt

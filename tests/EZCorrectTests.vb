@@ -9,7 +9,8 @@ Public Class EZCorrectTests
     Public Sub CorrectAllMendsWordsSpacingAndCapitals()
         Dim t As T
         t.T1 = "this is teh test,hello world. recieve it" & vbLf & "new line"
-        t = CorrectAll(t, , False)
+        ' The auto-correct list of the tests has a blank line between its two rows.
+        t = UI.Run(Function() CorrectAll(t, , False))
         Assert.Equal("this is the test, hello world. Receive it" & vbLf & "New line", t.T1)
         Assert.True(t.N >= 4)
         Assert.Contains("Language 1 Auto-Correct: 2", LogReport)
@@ -17,9 +18,12 @@ Public Class EZCorrectTests
 
     <Fact>
     Public Sub TheEditorGetsTheCorrectedTextWhetherOrNotCorrectWasClicked()
-        For Each ClickFirst As Boolean In {False, True}
-            Dim FileName As String = App.MediaDir & "\correct" & ClickFirst & ".txt"
-            File.WriteAllText(FileName, "this is teh test,hello")
+        ' The second run, on another text, closes the dialog unclicked again.
+        For Each Run As Integer In {1, 2, 3}
+            Dim ClickFirst As Boolean = Run = 3
+            Dim Word As String = If(Run = 2, "world", "hello")
+            Dim FileName As String = App.MediaDir & "\correct" & Run & ".txt"
+            File.WriteAllText(FileName, "this is teh test," & Word)
             Dim Text As String = UI.Run(Function()
                                             Dim r As RTB = App.Editor()
                                             r.OpenFile(FileName)
@@ -31,8 +35,8 @@ Public Class EZCorrectTests
                                             r.EZCorrectToolStripMenuItem.PerformClick()
                                             Return r.RichTextBox1.Text
                                         End Function)
-            Assert.Equal("this is the test, hello", Text)
-            Assert.Equal("this is the test, hello", File.ReadAllText(App.MediaDir & "\correct" & ClickFirst & "B.txt"))
+            Assert.Equal("this is the test, " & Word, Text)
+            Assert.Equal("this is the test, " & Word, File.ReadAllText(App.MediaDir & "\correct" & Run & "B.txt"))
         Next
     End Sub
 End Class

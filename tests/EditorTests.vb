@@ -100,19 +100,21 @@ Public Class EditorTests
         Dim Folder As String = Path.Combine(App.MediaDir, "words")
         Directory.CreateDirectory(Folder)
         File.WriteAllText(Path.Combine(Folder, "one.txt"), "the cat and the dog" & vbCrLf & "a cat")
-        File.WriteAllText(Path.Combine(Folder, "two.txt"), "the bird, and the fish.")
+        File.WriteAllText(Path.Combine(Folder, "two.txt"), "the bird, and the fish fish fish.")
         UI.Run(Sub()
                    Pstr = SetProperty(Pstr, "InitialFolder", Folder)
                    App.Editor().WordAnalyzerToolStripMenuItem.PerformClick()
                    Dim w As frmWordAnalyzer = Global.EZTranscribe.My.MyProject.Forms.frmWordAnalyzer
                    w.btnWordCount.PerformClick()
                    w.btnWordAnalyzerr.PerformClick()
+                   ' A second click while it runs changes nothing.
+                   w.btnWordAnalyzerr.PerformClick()
                    Assert.True(PumpUntil(Function() UI.Messages.Count = 2))
                    w.Close()
                End Sub)
         Dim Words As Integer = File.ReadAllLines(Path.Combine(Folder, "000-AllDictionaries.txt")).Count(Function(l) l <> "")
         Assert.Equal(7, Words)
-        Assert.Equal("Words before Starting: 12" & vbCrLf & "Words after removing duplicates: " & Words, UI.Messages(1))
+        Assert.Equal("Words before Starting: 14" & vbCrLf & "Words after removing duplicates: " & Words, UI.Messages(1))
     End Sub
 
     <Fact>

@@ -41,6 +41,25 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub SettingsWithoutStepFileIndexOrBaghdadiRestoreTheRestQuietly()
+        UI.Run(Sub()
+                   Dim f As Form1 = App.Main()
+                   Dim Kept As String = Pstr
+                   Dim Missing() As String = {"laststep:", "lastfileindex:", "baghdadi:"}
+                   Pstr = String.Join(vbCrLf, Kept.Split({vbCrLf}, StringSplitOptions.None).Where(Function(l) Not Missing.Any(Function(m) l.StartsWith(m)))) & vbCrLf & "beepwhencapslockison: True"
+                   f.EzPl1.Panel1.pStep = 3
+                   f.FileListBox1.SelectedIndex = 1
+                   f.RestoreLastProperties(2)
+                   Pstr = Kept
+                   Assert.Empty(UI.Messages)
+                   Assert.Equal(7.0!, f.EzPl1.Panel1.pStep)
+                   Assert.Equal(0, f.FileListBox1.SelectedIndex)
+                   Assert.True(f.EzPl1.Rtb1.BeepWhenCapslockIsOnToolStripMenuItem.Checked)
+                   f.EzPl1.Rtb1.BeepWhenCapslockIsOnToolStripMenuItem.Checked = False
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AutoSaveAndAdd1MinuteComeBackAsLeft()
         UI.Run(Sub()
                    Dim r As RTB = App.Main().EzPl1.Rtb1

@@ -27,6 +27,42 @@ Public Class PlayerTests
                    UI.Key(p.Panel1, Keys.Right)
                    UI.Key(p.Panel1, Keys.Right)
                    Assert.Equal(25L, p.EzP1.CurPos)
+                   ' The panel's own move steps from where the player is too.
+                   p.mMoveTo(Keys.Left)
+                   Assert.Equal(20L, p.EzP1.CurPos)
+                   p.mMoveTo(Keys.Right)
+                   Assert.Equal(25L, p.EzP1.CurPos)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheFullWindowButtonReportsTheScreenMode()
+        UI.Run(Sub()
+                   Dim p As EzPl = Load("a.wav").EzPl1
+                   Dim Modes As New List(Of EzPl.ScreenMode)
+                   AddHandler p.ScreenModeChanged, Sub(m) Modes.Add(m)
+                   p.Button2.PerformClick()
+                   p.Button2.PerformClick()
+                   Assert.Equal("FullWindow Normal", String.Join(" ", Modes))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheSeekBarShowsTheValueWithinItsRange()
+        UI.Run(Sub()
+                   Dim Bar As UserControl1 = Load("a.wav").EzPl1.EzP1.UserControl11
+                   Dim Track As Integer = Bar.PictureBox3.Left - Bar.PictureBox1.Width
+                   Bar.MaxVal = 100
+                   Bar.MinVal = 50
+                   Bar.CurrentValue = 100
+                   Assert.Equal(Track, Bar.PictureBox2.Width)
+                   Bar.CurrentValue = 75
+                   Assert.Equal(Track \ 2, Bar.PictureBox2.Width, 1)
+                   ' A minimum set to the maximum stays one below it.
+                   Bar.MinVal = 100
+                   Assert.Equal(99L, Bar.MinVal)
+                   Bar.MinVal = 0
+                   Bar.MaxVal = 60
                End Sub)
     End Sub
 
@@ -65,6 +101,8 @@ Public Class PlayerTests
     Public Sub AtTheEndOfAFilePlayAllMovesToTheNext()
         UI.Run(Sub()
                    Dim f As Form1 = Load("a.wav")
+                   Dim States As New List(Of EzP.PlyState)
+                   AddHandler f.EzPl1.EzP1.PlayStateChanged, Sub(s) States.Add(s)
                    f.EzPl1.chkPlayAll.Checked = True
                    f.EzPl1.EzP1.Play()
                    f.EzPl1.EzP1.CurPos = 59
@@ -73,6 +111,13 @@ Public Class PlayerTests
                    Assert.True(Moved)
                    Assert.Equal("b.wav", f.FileListBox1.FileName)
                    Assert.True(PumpUntil(Function() f.EzPl1.EzP1.PlayState = EzP.PlyState.Playing, 3000))
+                   ' No stop is reported after the next file's play.
+                   Assert.Equal(EzP.PlyState.Playing, States.Last())
+                   ' The last file's end is reported as a stop that stands.
+                   f.EzPl1.EzP1.CurPos = 29
+                   Assert.True(PumpUntil(Function() States.Last() = EzP.PlyState.Stopped, 3000))
+                   UI.Pump(300)
+                   Assert.Equal(EzP.PlyState.Stopped, States.Last())
                    f.EzPl1.EzP1.Pause()
                End Sub)
     End Sub
