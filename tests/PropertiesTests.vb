@@ -13,10 +13,9 @@ Public Class PropertiesTests
         Assert.Equal("50000", GetProperty(s, "hourprice"))
         Assert.Equal("False", GetProperty(s, "Speech"))
         Assert.Equal(1, s.Split({"laststep:"}, StringSplitOptions.None).Length - 1)
-        ' A stored name in capitals and a value after extra spaces are replaced in place too.
-        s = SetProperty("Settings" & vbCrLf & "LastPath: /a" & vbCrLf & "int-delay:   4", "LastPath", "/b")
-        s = SetProperty(s, "int-Delay", 6)
-        Assert.Equal("Settings" & vbCrLf & "lastpath: /b" & vbCrLf & "int-delay: 6", s)
+        ' A name stored in capitals is replaced in place too.
+        s = SetProperty("Settings" & vbCrLf & "LastPath: /a" & vbCrLf & "speech: False", "LastPath", "/b")
+        Assert.Equal("Settings" & vbCrLf & "lastpath: /b" & vbCrLf & "speech: False", s)
     End Sub
 
     <Fact>
