@@ -66,12 +66,13 @@ Module mdlProperties
         PV2 = vbCrLf & pn & ": "
         ' The stored line as it stands, whatever the case of its name and the spaces before its
         ' value, as GetProperty reads it.
-        PV1 = Split(Mid(Str, InStr(LCase(Str), PV2) + 2), vbCrLf)(0)
+        Dim Found As Integer = InStr(LCase(Str), PV2)
+        PV1 = Split(Mid(Str, Found + 2), vbCrLf)(0)
         resultStr = Str
         ReDim s(1)
         s(0) = vbCrLf & PV1
         s(1) = vbCrLf & pn & ": " & PropertyValue
-        If InStr(LCase(Str), PV2) < 1 Then
+        If Found < 1 Then
             resultStr = Str & vbCrLf & pn & ": " & PropertyValue
         Else
             resultStr = Replace(Str, s(0), s(1))

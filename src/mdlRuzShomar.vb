@@ -34,6 +34,10 @@ Module mdlRuzShomar
     ''' month/day/year, and elements 1 and 2 are year-month-day split on "-".
     ''' </summary>
     Public TarikheMabna() As String = {"5/19/2007", "1386-2-29", "1428-5-2"}
+    ''' <summary>
+    ''' TarikheMabna(0) as a date, read in the invariant culture whatever the machine's.
+    ''' </summary>
+    Dim MabnaDate As Date = Date.Parse(TarikheMabna(0), Globalization.CultureInfo.InvariantCulture)
 
     Public YearNames() As String = ({"مار", "اسب", "گوسفند", "ميمون", "مرغ", "سگ", "خوك", "موش", "گاو", "پلنگ", "خرگوش", "نهنگ"})
     ''' <summary>
@@ -290,7 +294,7 @@ Module mdlRuzShomar
         Dif = DateDifShamsi(s(0), s(1), s(2), stmYear, stmMonth, stmDay)
         ' A negative Dif moves back from the Gregorian reference date, so dates before it need no
         ' special case.
-        Result = DateAndTime.DateAdd("d", Dif, Date.Parse(TarikheMabna(0), Globalization.CultureInfo.InvariantCulture))
+        Result = DateAndTime.DateAdd("d", Dif, MabnaDate)
         RY = DateAndTime.Year(Result)
         RM = DateAndTime.Month(Result)
         RD = DateAndTime.Day(Result)
@@ -310,7 +314,7 @@ Module mdlRuzShomar
         g = Split(TarikheMabna(2), "-")
         s = Split(TarikheMabna(0), "/")
         Dif = DateDifGhamari(g(0), g(1), g(2), gtmYear, gtmMonth, gtmDay)
-        Result = DateAndTime.DateAdd("d", Dif, Date.Parse(TarikheMabna(0), Globalization.CultureInfo.InvariantCulture))
+        Result = DateAndTime.DateAdd("d", Dif, MabnaDate)
         RY = DateAndTime.Year(Result)
         RM = DateAndTime.Month(Result)
         RD = DateAndTime.Day(Result)
@@ -388,9 +392,8 @@ Module mdlRuzShomar
             MiladiToShamsi = ""
         Else
             tm = New Date(mtsYear, mtsMonth, mtsDay)
-            ' TarikheMabna(0) is written month/day/year, so it is read in the invariant culture,
-            ' whatever the machine's. d is negative for days before the reference date.
-            d = DateAndTime.DateDiff("d", Date.Parse(TarikheMabna(0), Globalization.CultureInfo.InvariantCulture), tm)
+            ' d is negative for days before the reference date.
+            d = DateAndTime.DateDiff("d", MabnaDate, tm)
             s = Split(TarikheMabna(1), "-")
             MiladiToShamsi = AddToShamsi(s(0), s(1), s(2), d)
         End If
@@ -405,7 +408,7 @@ Module mdlRuzShomar
             MiladiToGhamari = ""
         Else
             tm = New Date(mtgYear, mtgMonth, mtgDay)
-            d = DateAndTime.DateDiff("d", Date.Parse(TarikheMabna(0), Globalization.CultureInfo.InvariantCulture), tm)
+            d = DateAndTime.DateDiff("d", MabnaDate, tm)
             s = Split(TarikheMabna(2), "-")
             MiladiToGhamari = AddToGhamari(s(0), s(1), s(2), d)
         End If
