@@ -372,7 +372,7 @@ Public Class Form1
             EzPl1.Prev1 = 0
             EzPl1.EzP1.Source = FilePath
             EzPl1.Prev1 = 0
-            ' The index is saved so RLP1 can reselect this file on the next start.
+            ' The index is saved so RestoreLastPath can reselect this file on the next start.
             Pstr = SetProperty(Pstr, "LastFileIndex", FileListBox1.SelectedIndex, False)
 
 
@@ -483,7 +483,7 @@ Public Class Form1
     ''' </summary>
     ''' <param name="P">The Properties String</param>
     ''' <remarks></remarks>
-    Public Sub RLP1(ByVal P As String)
+    Public Sub RestoreLastPath(ByVal P As String)
         Try
             Dim LastPath2 As String = GetProperty(P, "LastPath")
             ' Nothing is restored if the saved folder no longer exists. The drive is set before
@@ -509,7 +509,7 @@ Public Class Form1
     ''' </summary>
     ''' <param name="p">The Properties String</param>
     ''' <remarks></remarks>
-    Public Sub RLP2(ByVal p As String)
+    Public Sub RestoreEditorHeight(ByVal p As String)
         Try
             Dim rtbLastHeight = GetProperty(p, "rtbLastHeight")
             If rtbLastHeight = "" Then rtbLastHeight = 300
@@ -532,7 +532,7 @@ Public Class Form1
     ''' </summary>
     ''' <param name="p">The Properties String</param>
     ''' <remarks></remarks>
-    Public Sub RLP3(ByVal p As String)
+    Public Sub RestoreNumericSettings(ByVal p As String)
         Try
             Dim lStep = GetProperty(p, "LastStep")
             ' Stored values below 1, or none, fall back to step 7, interval 15 and delay 4. A value
@@ -572,7 +572,7 @@ Public Class Form1
     ''' </summary>
     ''' <param name="p">The Properties String</param>
     ''' <remarks></remarks>
-    Public Sub RLP4(ByVal p As String)
+    Public Sub RestoreEditorOptions(ByVal p As String)
         Try
             ' Each stored key sets one menu check, in this order. The first exception stops the
             ' options after it.
@@ -633,7 +633,7 @@ Public Class Form1
     ''' </summary>
     ''' <param name="p">The Properties String</param>
     ''' <remarks></remarks>
-    Public Sub RLP5(ByVal p As String)
+    Public Sub RestoreDefaultLanguage(ByVal p As String)
         Try
             ' Only "2" selects the second language. Any other value, including a missing one,
             ' selects the first and passes 1 to AdjustLanguage.
@@ -652,14 +652,14 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' A sub-procedure to the RestaureLastProperties Procedure, restores the last 
+    ''' A sub-procedure to the RestoreLastProperties Procedure, restores the last 
     ''' StudyMode state
     ''' </summary>
     ''' <param name="p">The property string</param>
     ''' <remarks>This procedure must be called only after all the Forms and Modules
     ''' are loaded so it is usually called on one of the later loading Events or times.
     ''' </remarks>
-    Public Sub RLP6(ByVal p As String)
+    Public Sub RestoreStudyMode(ByVal p As String)
         Try
             Dim tmp As Object = CBool2(GetProperty(p, "RTBVisible"))
 
@@ -677,14 +677,14 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' A sub-procedure to the RestaureLastProperties Procedure, restores the last 
+    ''' A sub-procedure to the RestoreLastProperties Procedure, restores the last 
     ''' AlertVolume state and the RichTextBox Backcolor
     ''' </summary>
     ''' <param name="p">The property string</param>
     ''' <remarks>This procedure must be called only after all the Forms and Modules
     ''' are loaded so it is usually called on one of the later loading Events or times.
     ''' </remarks>
-    Public Sub RLP7(ByVal p As String)
+    Public Sub RestoreVolumeAndBackColor(ByVal p As String)
         Try
             ' This reads Pstr, not p; RestoreLastProperties passes the same string in both. Volume
             ' is 30 when the value is missing or not numeric. The back color is stored as an ARGB
@@ -719,35 +719,36 @@ Public Class Form1
         Try
             ' Steps run one per tmrFirstActivate tick, with rlDelay rising by one each tick. Steps
             ' 1 and 3 are idle ticks. Step 2 restores all settings. Step 4 opens the selected
-            ' file. Steps 5 to 20 keep asking the player to pause and run R1 once it is paused. R1
-            ' stops the timer. If the player never pauses by step 20, later ticks do nothing.
+            ' file. Steps 5 to 20 keep asking the player to pause and run FinishRestoring once it is
+            ' paused. FinishRestoring stops the timer. If the player never pauses by step 20, later
+            ' ticks do nothing.
             ' Form1_Activated resets the count to 0, so each activation while the timer is still
             ' on starts the sequence over.
             Select Case rlDelay
                 Case 1
 
                 Case 2
-                    RLP1(P)
-                    RLP2(P)
-                    RLP3(P)
-                    RLP4(P)
-                    RLP5(P)
-                    RLP6(P)
-                    RLP7(P)
+                    RestoreLastPath(P)
+                    RestoreEditorHeight(P)
+                    RestoreNumericSettings(P)
+                    RestoreEditorOptions(P)
+                    RestoreDefaultLanguage(P)
+                    RestoreStudyMode(P)
+                    RestoreVolumeAndBackColor(P)
                 Case 3
 
                 Case 4
                     OpenFile()
                 Case 5 To 20
-                    ' Pause is only requested here. R1 runs on this tick only if the state already
-                    ' reads Paused; otherwise the next tick tries again.
+                    ' Pause is only requested here. FinishRestoring runs on this tick only if the state
+                    ' already reads Paused; otherwise the next tick tries again.
                     If EzPl1.EzP1.PlayState <> EzP.PlyState.Paused Then
                         EzPl1.EzP1.Pause()
                         If EzPl1.EzP1.PlayState = EzP.PlyState.Paused Then
-                            R1()
+                            FinishRestoring()
                         End If
                     Else
-                        R1()
+                        FinishRestoring()
                     End If
                 Case Else
             End Select
@@ -756,7 +757,7 @@ Public Class Form1
         End Try
     End Sub
 
-    Public Sub R1()
+    Public Sub FinishRestoring()
         ' The timer is stopped before recovery is offered, so the message box in CheckRTBLastFile
         ' cannot be reached again by later ticks. LastPositionRestored is set only after recovery
         ' has finished.
@@ -847,8 +848,8 @@ Public Class Form1
     End Sub
 
     Private Sub DirListBox1_Change(ByVal sender As Object, ByVal e As System.EventArgs) Handles DirListBox1.Change
-        ' The file list follows the folder. The path and drive are stored on every change so RLP1
-        ' can return to them.
+        ' The file list follows the folder. The path and drive are stored on every change so
+        ' RestoreLastPath can return to them.
         FileListBox1.Path = DirListBox1.Path
         Pstr = SetProperty(Pstr, "LastPath", FileListBox1.Path, False)
         Pstr = SetProperty(Pstr, "LastDrive", DriveListBox1.Drive, False)

@@ -5,10 +5,10 @@
 Public Class frmEZCorrect
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim Txt As T
-        Txt.T1 = RichTextBox1.Text
+        Dim Txt As CorrectionResult
+        Txt.Text = RichTextBox1.Text
         Txt = CorrectAll(Txt, , CheckBox1.Checked)
-        RichTextBox2.Text = Txt.T1
+        RichTextBox2.Text = Txt.Text
     End Sub
 
     ''' <summary>

@@ -3,7 +3,7 @@ Imports System.IO
 
 Module mdlEZCorrect
 
-    Public T3 As T '=Corrected Text, Total corrections
+    Public RunningTotal As CorrectionResult '=Corrected Text, Total corrections
     Public RemainingRows, TotalRows As Long
     Public AvailableLangs As Languages
     Public SpellFolder As String
@@ -11,7 +11,7 @@ Module mdlEZCorrect
     Public FarsiSpecial As FarsiSpecialFiles
     Public LogReport As String
 
-    Public Function CorrectAll(ByVal Txt As T, Optional ByVal Lan As String = "", Optional ByVal CorrectNimfaseleh As Boolean = True) As T
+    Public Function CorrectAll(ByVal Txt As CorrectionResult, Optional ByVal Lan As String = "", Optional ByVal CorrectNimfaseleh As Boolean = True) As CorrectionResult
         Try
             ' Reloads every spelling file on each call, so edits to the lists take effect on
             ' the next run.
@@ -19,9 +19,9 @@ Module mdlEZCorrect
             ' Assigned before any stage runs, so an exception later still returns the text as
             ' corrected up to the last finished stage.
             CorrectAll = Txt
-            ' T3 is the module-wide total that every stage adds to, so it must start at 0 on
-            ' each call.
-            T3.N = 0
+            ' RunningTotal is the module-wide total that every stage adds to, so it must start at 0
+            ' on each call.
+            RunningTotal.Count = 0
             TotalRows = _
             RequiredSpellFiles.Lang2FindArray.Length + _
             RequiredSpellFiles.Lang1FindArray.Length + _
@@ -41,68 +41,68 @@ Module mdlEZCorrect
             ' RemainingRows stays above zero until it is set to 0 at the end.
             TotalRows = (1.05 * TotalRows)
             RemainingRows = TotalRows
-            CorrectAll = C1GeneralCorrections(CorrectAll)
+            CorrectAll = GeneralCorrections(CorrectAll)
             'Correct the 2 languages
-            CorrectAll = C2CorrectThe2Languages(CorrectAll)
+            CorrectAll = CorrectThe2Languages(CorrectAll)
             'Correct Farsi
-            CorrectAll = C3CorrectFarsi(CorrectAll, CorrectNimfaseleh)
+            CorrectAll = CorrectFarsi(CorrectAll, CorrectNimfaseleh)
             ' When half-spaces are not wanted, any Chr(157) half-space marker already in the
             ' text becomes a plain space.
-            If CorrectNimfaseleh = False Then CorrectAll.T1 = Replace(CorrectAll.T1, Chr(157), " ")
+            If CorrectNimfaseleh = False Then CorrectAll.Text = Replace(CorrectAll.Text, Chr(157), " ")
 
             'Space before punctuations correction
-            CorrectAll.T1 = Replace(CorrectAll.T1, " .", ".")
-            CorrectAll.T1 = Replace(CorrectAll.T1, " ,", ",")
-            CorrectAll.T1 = Replace(CorrectAll.T1, " ،", "،")
+            CorrectAll.Text = Replace(CorrectAll.Text, " .", ".")
+            CorrectAll.Text = Replace(CorrectAll.Text, " ,", ",")
+            CorrectAll.Text = Replace(CorrectAll.Text, " ،", "،")
             ' Removes a trailing space after a period at the end of a line, for both LF and CR
             ' line breaks.
-            CorrectAll.T1 = Replace(CorrectAll.T1, ". " & vbLf, "." & vbLf)
-            CorrectAll.T1 = Replace(CorrectAll.T1, ". " & vbCr, "." & vbCr)
-            If CorrectAll.N < 1 Then CorrectAll.N = 0
+            CorrectAll.Text = Replace(CorrectAll.Text, ". " & vbLf, "." & vbLf)
+            CorrectAll.Text = Replace(CorrectAll.Text, ". " & vbCr, "." & vbCr)
+            If CorrectAll.Count < 1 Then CorrectAll.Count = 0
             RemainingRows = 0
         Catch ex As Exception
             MsgBox("Function CorrectAll: " & ex.Message)
         End Try
     End Function
 
-    Public Function C3CorrectFarsi(ByVal T2 As T, Optional ByVal CorrectNimfaseleh As Boolean = True) As T
-        T2 = F1AlefHamzeh(T2)
-        T3.N = T3.N + T2.N
+    Public Function CorrectFarsi(ByVal T2 As CorrectionResult, Optional ByVal CorrectNimfaseleh As Boolean = True) As CorrectionResult
+        T2 = CorrectAlefHamzeh(T2)
+        RunningTotal.Count = RunningTotal.Count + T2.Count
         RemainingRows = RemainingRows - FarsiSpecial.AlefHamzehArray.Length
-        LogReport = LogReport & vbCrLf & "Alef-Hamzeh: " & T2.N & vbTab & "Subtotal: " & T3.N
+        LogReport = LogReport & vbCrLf & "Alef-Hamzeh: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
 
         'Correct Shan to Sha'n
-        T2 = F2Shan(T2)
-        T3.N = T3.N + T2.N
-        LogReport = LogReport & vbCrLf & "Shan: " & T2.N & vbTab & "Subtotal: " & T3.N
+        T2 = CorrectShan(T2)
+        RunningTotal.Count = RunningTotal.Count + T2.Count
+        LogReport = LogReport & vbCrLf & "Shan: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
 
         'Replace words everywhere else
-        T2 = G2ReplaceEverywhere(T2)
-        T3.N = T3.N + T2.N
+        T2 = ReplaceEverywhere(T2)
+        RunningTotal.Count = RunningTotal.Count + T2.Count
         RemainingRows = RemainingRows - RequiredSpellFiles.ReplaceEverywhereFind.Length
-        LogReport = LogReport & vbCrLf & "ReplaceEverywhere: " & T2.N & vbTab & "Subtotal: " & T3.N
+        LogReport = LogReport & vbCrLf & "ReplaceEverywhere: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
 
         'Correct Nimfaseleh
         If CorrectNimfaseleh = True Then
-            T2 = F3NFAfter(T2)
-            T3.N = T3.N + T2.N
+            T2 = CorrectNFAfter(T2)
+            RunningTotal.Count = RunningTotal.Count + T2.Count
             RemainingRows = RemainingRows - FarsiSpecial.NFAfterArray.Length
-            LogReport = LogReport & vbCrLf & "NF After: " & T2.N & vbTab & "Subtotal: " & T3.N
+            LogReport = LogReport & vbCrLf & "NF After: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
 
-            T2 = F4NFAfterHeh(T2)
-            T3.N = T3.N + T2.N
+            T2 = CorrectNFAfterHeh(T2)
+            RunningTotal.Count = RunningTotal.Count + T2.Count
             RemainingRows = RemainingRows - FarsiSpecial.NFAfterHehArray.Length
-            LogReport = LogReport & vbCrLf & "NF After Heh: " & T2.N & vbTab & "Subtotal: " & T3.N
+            LogReport = LogReport & vbCrLf & "NF After Heh: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
 
-            T2 = F5NFBefore(T2)
-            T3.N = T3.N + T2.N
+            T2 = CorrectNFBefore(T2)
+            RunningTotal.Count = RunningTotal.Count + T2.Count
             RemainingRows = RemainingRows - FarsiSpecial.NFBeforeArray.Length
-            LogReport = LogReport & vbCrLf & "NF Before: " & T2.N & vbTab & "Subtotal: " & T3.N
+            LogReport = LogReport & vbCrLf & "NF Before: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
 
-            T2 = F6Nimfaseleh(T2)
-            T3.N = T3.N + T2.N
+            T2 = CorrectNimfaselehWords(T2)
+            RunningTotal.Count = RunningTotal.Count + T2.Count
             RemainingRows = RemainingRows - FarsiSpecial.NimfaselehArray.Length
-            LogReport = LogReport & vbCrLf & "Nimfaseleh: " & T2.N & vbTab & "Subtotal: " & T3.N
+            LogReport = LogReport & vbCrLf & "Nimfaseleh: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
         Else
             RemainingRows = RemainingRows - FarsiSpecial.NFAfterArray.Length
             RemainingRows = RemainingRows - FarsiSpecial.NFAfterHehArray.Length
@@ -111,119 +111,119 @@ Module mdlEZCorrect
         End If
 
         'Correct Tanvin
-        T2 = F7Tanvin(T2)
-        T3.N = T3.N + T2.N
+        T2 = CorrectTanvin(T2)
+        RunningTotal.Count = RunningTotal.Count + T2.Count
         RemainingRows = RemainingRows - FarsiSpecial.TanvinArray.Length
-        LogReport = LogReport & vbCrLf & "Tanvin: " & T2.N & vbTab & "Subtotal: " & T3.N
+        LogReport = LogReport & vbCrLf & "Tanvin: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
 
         'Correct Vav-Hamzeh
-        T2 = F8VavHamzeh(T2)
-        T3.N = T3.N + T2.N
+        T2 = CorrectVavHamzeh(T2)
+        RunningTotal.Count = RunningTotal.Count + T2.Count
         RemainingRows = RemainingRows - FarsiSpecial.VavHamzehArray.Length
-        LogReport = LogReport & vbCrLf & "Vav-Hamzeh: " & T2.N & vbTab & "Subtotal: " & T3.N
+        LogReport = LogReport & vbCrLf & "Vav-Hamzeh: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
         ' Returns the running total since CorrectAll started, not only the Farsi count.
-        ' CorrectAll keeps this as the overall N.
-        T2.N = T3.N
+        ' CorrectAll keeps this as the overall Count.
+        T2.Count = RunningTotal.Count
         Return T2
     End Function
 
-    Public Function F1AlefHamzeh(ByVal T2 As T) As T
+    Public Function CorrectAlefHamzeh(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim Key, Output As String
         Dim I As Long
         Dim z As Long = 0
-        T2.N = 0
+        T2.Count = 0
         For I = z To FarsiSpecial.AlefHamzehArray.Length - 1
             Key = FarsiSpecial.AlefHamzehArray(I)
             ' Every "ا" in the listed word becomes "أ", and it is replaced only as a whole
-            ' word through Check1.
+            ' word through ReplaceWholeWord.
             Output = Replace(FarsiSpecial.AlefHamzehArray(I), "ا", "أ")
-            T2 = Check1(T2, Key, Output)
+            T2 = ReplaceWholeWord(T2, Key, Output)
         Next I
         Return T2
     End Function
 
-    Public Function F2Shan(ByVal Txt As T) As T
+    Public Function CorrectShan(ByVal Txt As CorrectionResult) As CorrectionResult
         Dim T4, T5 As String
         Dim TotalRow As Long
         Dim StrWord As String = " شان "
         Dim NewWord As String = " شأن "
-        F2Shan = Txt
-        F2Shan.N = 0
+        CorrectShan = Txt
+        CorrectShan.Count = 0
         ' Not driven by a list, so RemainingRows is not reduced for this stage.
-        If InStr(F2Shan.T1, StrWord) > 0 Then
-            T4 = F2Shan.T1
-            F2Shan.T1 = Replace(F2Shan.T1, StrWord, NewWord)
+        If InStr(CorrectShan.Text, StrWord) > 0 Then
+            T4 = CorrectShan.Text
+            CorrectShan.Text = Replace(CorrectShan.Text, StrWord, NewWord)
             T5 = Replace(T4, StrWord, "")
             TotalRow = Len(T4) - Len(T5)
             ' Each replaced occurrence shortens T5 by Len(StrWord), which is 5 here. For
-            ' example, 10 characters removed gives N = 2.
-            If TotalRow > 0 Then F2Shan.N = TotalRow / Len(StrWord)
+            ' example, 10 characters removed gives Count = 2.
+            If TotalRow > 0 Then CorrectShan.Count = TotalRow / Len(StrWord)
         End If
     End Function
 
-    Public Function F3NFAfter(ByVal Txt As T) As T
-        F3NFAfter = Txt
+    Public Function CorrectNFAfter(ByVal Txt As CorrectionResult) As CorrectionResult
+        CorrectNFAfter = Txt
         Dim Key, Output As String
         Dim Z As Long = 0
         Dim I As Long
-        F3NFAfter.N = 0
+        CorrectNFAfter.Count = 0
         For I = Z To FarsiSpecial.NFAfterArray.Length - 1
             ' Only a listed word with a space on both sides matches. The trailing space
             ' becomes a half-space, joining the word to the next one.
             Key = " " & FarsiSpecial.NFAfterArray(I) & " "
             Output = " " & FarsiSpecial.NFAfterArray(I) & Chr(157)
-            If InStr(F3NFAfter.T1, Key) > 0 Then
-                F3NFAfter.N = F3NFAfter.N + NumOf(F3NFAfter.T1, Key)
-                F3NFAfter.T1 = Replace(F3NFAfter.T1, Key, Output)
+            If InStr(CorrectNFAfter.Text, Key) > 0 Then
+                CorrectNFAfter.Count = CorrectNFAfter.Count + NumOf(CorrectNFAfter.Text, Key)
+                CorrectNFAfter.Text = Replace(CorrectNFAfter.Text, Key, Output)
             End If
         Next
     End Function
 
-    Public Function F4NFAfterHeh(ByVal Txt As T) As T
+    Public Function CorrectNFAfterHeh(ByVal Txt As CorrectionResult) As CorrectionResult
         Dim Key As String = ""
         Dim Output2 As String
         Dim I As Long
         Dim K As Long
 
-        F4NFAfterHeh = Txt
+        CorrectNFAfterHeh = Txt
         'Punctuation And Farsi-Specific
-        F4NFAfterHeh.N = 0
+        CorrectNFAfterHeh.Count = 0
         For I = 0 To FarsiSpecial.NFAfterHehArray.Length - 1
             ' Matches a listed word that follows a word ending in "ه" and a space. This outer
             ' check skips the punctuation loop when the word is absent.
             Key = "ه " & FarsiSpecial.NFAfterHehArray(I)
-            If InStr(F4NFAfterHeh.T1, Key) Then
+            If InStr(CorrectNFAfterHeh.Text, Key) Then
                 For K = 0 To RequiredSpellFiles.PunctuationsArray.Length - 1
                     Key = "ه " & FarsiSpecial.NFAfterHehArray(I)
                     Key = Key & RequiredSpellFiles.PunctuationsArray(K)
-                    If InStr(F4NFAfterHeh.T1, Key) > 0 Then
+                    If InStr(CorrectNFAfterHeh.Text, Key) > 0 Then
                         ' Turns the space after "ه" into a half-space and keeps the mark that
                         ' ended the word.
                         Output2 = "ه" & Chr(157) & FarsiSpecial.NFAfterHehArray(I) & RequiredSpellFiles.PunctuationsArray(K)
-                        F4NFAfterHeh.N = F4NFAfterHeh.N + NumOf(F4NFAfterHeh.T1, Key)
-                        F4NFAfterHeh.T1 = Replace(F4NFAfterHeh.T1, Key, Output2)
+                        CorrectNFAfterHeh.Count = CorrectNFAfterHeh.Count + NumOf(CorrectNFAfterHeh.Text, Key)
+                        CorrectNFAfterHeh.Text = Replace(CorrectNFAfterHeh.Text, Key, Output2)
                     End If
                 Next
             End If
         Next
     End Function
 
-    Public Function F5NFBefore(ByVal T2 As T) As T
+    Public Function CorrectNFBefore(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim Key, Output As String
         Dim I, K As Long
-        T2.N = 0
+        T2.Count = 0
         For I = 0 To FarsiSpecial.NFBeforeArray.Length - 1
             Key = " " & FarsiSpecial.NFBeforeArray(I)
-            If InStr(T2.T1, Key) > 0 Then
+            If InStr(T2.Text, Key) > 0 Then
                 For K = 0 To RequiredSpellFiles.PunctuationsArray.Length - 1
                     Key = " " & FarsiSpecial.NFBeforeArray(I) & RequiredSpellFiles.PunctuationsArray(K)
-                    If InStr(T2.T1, Key) > 0 Then
+                    If InStr(T2.Text, Key) > 0 Then
                         ' The space before the listed word becomes a half-space, joining it to
                         ' the previous word. The match needs a punctuation entry right after
                         ' the word.
                         Output = Chr(157) & FarsiSpecial.NFBeforeArray(I) & RequiredSpellFiles.PunctuationsArray(K)
-                        T2.N = T2.N + NumOf(T2.T1, Key)
-                        T2.T1 = Replace(T2.T1, Key, Output)
+                        T2.Count = T2.Count + NumOf(T2.Text, Key)
+                        T2.Text = Replace(T2.Text, Key, Output)
                     End If
                 Next
             End If
@@ -231,75 +231,75 @@ Module mdlEZCorrect
         Return T2
     End Function
 
-    Public Function F6Nimfaseleh(ByVal T2 As T) As T
+    Public Function CorrectNimfaselehWords(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim Key, Output As String
         Dim I As Long
-        T2.N = 0
+        T2.Count = 0
         For I = 0 To FarsiSpecial.NimfaselehArray.Length - 1
             Key = FarsiSpecial.NimfaselehArray(I)
             ' List entries hold the words separated by spaces. Each space becomes the
             ' half-space in the output.
             Output = Replace(FarsiSpecial.NimfaselehArray(I), Chr(32), Chr(157))
-            T2 = Check1(T2, Key, Output)
+            T2 = ReplaceWholeWord(T2, Key, Output)
         Next
         Return T2
     End Function
 
-    Public Function F7Tanvin(ByVal T2 As T) As T
+    Public Function CorrectTanvin(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim Key, Output As String
         Dim I As Long
-        T2.N = 0
+        T2.Count = 0
         For I = 0 To FarsiSpecial.TanvinArray.Length - 1
             Key = FarsiSpecial.TanvinArray(I)
             ' Appends the tanvin mark to the whole-word match. The key itself is left
             ' unchanged.
             Output = FarsiSpecial.TanvinArray(I) & "ً"
-            T2 = Check1(T2, Key, Output)
+            T2 = ReplaceWholeWord(T2, Key, Output)
         Next
         Return T2
     End Function
 
-    Public Function F8VavHamzeh(ByVal T2 As T) As T
+    Public Function CorrectVavHamzeh(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim Key, Output As String
         Dim I As Long
-        T2.N = 0
+        T2.Count = 0
         For I = 0 To FarsiSpecial.VavHamzehArray.Length - 1
             Key = FarsiSpecial.VavHamzehArray(I)
             ' Every "و" in the listed word becomes "ؤ", and it is replaced only as a whole
-            ' word through Check1.
+            ' word through ReplaceWholeWord.
             Output = Replace(FarsiSpecial.VavHamzehArray(I), "و", "ؤ")
-            T2 = Check1(T2, Key, Output)
+            T2 = ReplaceWholeWord(T2, Key, Output)
         Next
         Return T2
     End Function
 
-    Public Function C2CorrectThe2Languages(ByVal T2 As T) As T
+    Public Function CorrectThe2Languages(ByVal T2 As CorrectionResult) As CorrectionResult
         'Correct Lang1
-        T2 = R1ReplaceLang1Words(T2)
-        T3.N = T3.N + T2.N
+        T2 = ReplaceLang1Words(T2)
+        RunningTotal.Count = RunningTotal.Count + T2.Count
         RemainingRows = RemainingRows - RequiredSpellFiles.Lang1FindArray.Length
-        LogReport = LogReport & vbCrLf & "Language 1 Auto-Correct: " & T2.N & vbTab & "Subtotal: " & T3.N
+        LogReport = LogReport & vbCrLf & "Language 1 Auto-Correct: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
 
         'Correct Lang2
-        T2 = R2ReplaceLang2Words(T2)
-        T3.N = T3.N + T2.N
+        T2 = ReplaceLang2Words(T2)
+        RunningTotal.Count = RunningTotal.Count + T2.Count
         RemainingRows = RemainingRows - RequiredSpellFiles.Lang2FindArray.Length
-        LogReport = LogReport & vbCrLf & "Language 2 Auto-Correct: " & T2.N & vbTab & "Subtotal: " & T3.N
+        LogReport = LogReport & vbCrLf & "Language 2 Auto-Correct: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
         Return T2
     End Function
 
-    Public Function R1ReplaceLang1Words(ByVal T2 As T) As T
+    Public Function ReplaceLang1Words(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim Key, Output As String
         Dim I As Long
         Dim L As Long = 0
-        T2.N = 0
+        T2.Count = 0
         For I = L To RequiredSpellFiles.Lang1FindArray.Length - 1
             '1. Replace lower-case versions
             Key = RequiredSpellFiles.Lang1FindArray(I)
             ' Indexed with the find array's position, so Lang1ReplaceArray must come from the
             ' same files, in the same order, with one entry per row.
             Output = RequiredSpellFiles.Lang1ReplaceArray(I)
-            T2 = Check1(T2, Key, Output)
+            T2 = ReplaceWholeWord(T2, Key, Output)
 
             '2. If it wasn't an English word (like i),
             If Key = "i" Then Continue For
@@ -314,7 +314,7 @@ Module mdlEZCorrect
                 & Right(Output, Len(Output) - 1)
             If Asc(Key) >= 97 And Asc(Key) <= 122 Then Key = Chr(Asc(Key) - 32) _
                 & Right(Key, Len(Key) - 1)
-            T2 = Check1(T2, Key, Output)
+            T2 = ReplaceWholeWord(T2, Key, Output)
         Next I
         Return T2
     End Function
@@ -325,13 +325,13 @@ Module mdlEZCorrect
     ''' include space, line breaks and the half-space. For example, with " " in the list, " teh
     ''' " is replaced but "tehran" is not. The marks on both sides are kept in the output.
     ''' </summary>
-    Public Function Check1(ByVal T2 As T, ByVal A As String, ByVal B As String) As T
+    Public Function ReplaceWholeWord(ByVal T2 As CorrectionResult, ByVal A As String, ByVal B As String) As CorrectionResult
         Dim AA As String = A
         Dim BB As String = B
 
         Dim T As String
 
-        If InStr(T2.T1, A) > 0 Then
+        If InStr(T2.Text, A) > 0 Then
             Dim Y, Z As Long
             For Y = 0 To RequiredSpellFiles.PunctuationsArray.Length - 1
                 'Make sure punctuations will never start with '
@@ -339,7 +339,7 @@ Module mdlEZCorrect
 
                 A = AA
                 A = RequiredSpellFiles.PunctuationsArray(Y) & A
-                If InStr(T2.T1, A) > 0 Then
+                If InStr(T2.Text, A) > 0 Then
                     T = A
                     For Z = 0 To RequiredSpellFiles.PunctuationsArray.Length - 1
                         'Make sure punctuations will never start with '
@@ -347,13 +347,13 @@ Module mdlEZCorrect
 
                         A = T
                         A = A & RequiredSpellFiles.PunctuationsArray(Z)
-                        If InStr(T2.T1, A) > 0 Then
+                        If InStr(T2.Text, A) > 0 Then
                             B = BB
                             B = RequiredSpellFiles.PunctuationsArray(Y) & B & RequiredSpellFiles.PunctuationsArray(Z)
                             ' Counted before replacing, on the same text, so the count matches
                             ' the number of replacements Replace makes.
-                            T2.N = T2.N + NumOf(T2.T1, A)
-                            T2.T1 = Replace(T2.T1, A, B)
+                            T2.Count = T2.Count + NumOf(T2.Text, A)
+                            T2.Text = Replace(T2.Text, A, B)
                         End If
                     Next Z
                 End If
@@ -362,33 +362,33 @@ Module mdlEZCorrect
         Return T2
     End Function
 
-    Public Function R2ReplaceLang2Words(ByVal T2 As T) As T
+    Public Function ReplaceLang2Words(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim Key, Output As String
         Dim I As Long
         Dim L As Long = 0
-        T2.N = 0
+        T2.Count = 0
         For I = L To RequiredSpellFiles.Lang2FindArray.Length - 1
             '1. Replace lower-case versions
             Key = RequiredSpellFiles.Lang2FindArray(I)
             Output = RequiredSpellFiles.Lang2ReplaceArray(I)
-            T2 = Check1(T2, Key, Output)
+            T2 = ReplaceWholeWord(T2, Key, Output)
         Next I
         Return T2
     End Function
 
-    Public Function C1GeneralCorrections(ByVal T2 As T) As T
-        T2 = G1Capitalize(T2)
-        T3.N = T3.N + T2.N
-        ' Assigns rather than appends, so this starts a fresh report. C1 must run before the
-        ' other stages, which append to it.
-        LogReport = "EZ Correct Report" & vbCrLf & "Capitalization: " & T2.N & " items" & vbTab & "Subtotal: " & T3.N
-        T2 = G3SpaceAfterPunctuations(T2)
-        T3.N = T3.N + T2.N
-        LogReport = LogReport & vbCrLf & "Space after punctuation: " & T2.N & vbTab & "Subtotal: " & T3.N
+    Public Function GeneralCorrections(ByVal T2 As CorrectionResult) As CorrectionResult
+        T2 = CapitalizeFirstLetters(T2)
+        RunningTotal.Count = RunningTotal.Count + T2.Count
+        ' Assigns rather than appends, so this starts a fresh report. GeneralCorrections must run
+        ' before the other stages, which append to it.
+        LogReport = "EZ Correct Report" & vbCrLf & "Capitalization: " & T2.Count & " items" & vbTab & "Subtotal: " & RunningTotal.Count
+        T2 = SpaceAfterPunctuations(T2)
+        RunningTotal.Count = RunningTotal.Count + T2.Count
+        LogReport = LogReport & vbCrLf & "Space after punctuation: " & T2.Count & vbTab & "Subtotal: " & RunningTotal.Count
         Return T2
     End Function
 
-    Public Function G1Capitalize(ByVal T2 As T) As T
+    Public Function CapitalizeFirstLetters(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim SearchFor As Long = 9
         Dim I, J As Long
         Dim Capitalize(SearchFor) As String
@@ -405,43 +405,44 @@ Module mdlEZCorrect
         Capitalize(7) = "M: "
         Capitalize(8) = "   "
         Capitalize(9) = vbLf
-        G1Capitalize.N = 0
-        G1Capitalize.T1 = T2.T1
+        CapitalizeFirstLetters.Count = 0
+        CapitalizeFirstLetters.Text = T2.Text
         For I = L To SearchFor
-            If InStr(G1Capitalize.T1, Capitalize(I)) > 0 Then
+            If InStr(CapitalizeFirstLetters.Text, Capitalize(I)) > 0 Then
                 ' Character codes 97 to 122 are ASCII a to z, and subtracting 32 gives the
                 ' capital letter. Letters outside ASCII are never capitalized here.
                 For J = 97 To 122
-                    G1Capitalize.N = G1Capitalize.N + NumOf(G1Capitalize.T1, Capitalize(I) & Chr(J))
-                    G1Capitalize.T1 = Replace(G1Capitalize.T1, Capitalize(I) & Chr(J), Capitalize(I) & Chr(J - 32))
+                    CapitalizeFirstLetters.Count = CapitalizeFirstLetters.Count + NumOf(CapitalizeFirstLetters.Text, Capitalize(I) & Chr(J))
+                    CapitalizeFirstLetters.Text = Replace(CapitalizeFirstLetters.Text, Capitalize(I) & Chr(J), Capitalize(I) & Chr(J - 32))
                 Next J
             End If
         Next
         ' Repeats because one pass over "Mr...." leaves "Mr..". Replace does not rescan its
         ' own output.
-        While InStr(G1Capitalize.T1, "Mr..") > 0
-            G1Capitalize.T1 = Replace(G1Capitalize.T1, "Mr..", "Mr.")
+        While InStr(CapitalizeFirstLetters.Text, "Mr..") > 0
+            CapitalizeFirstLetters.Text = Replace(CapitalizeFirstLetters.Text, "Mr..", "Mr.")
         End While
     End Function
 
     ''' <summary>
-    ''' N is zeroed first and these replacements are not counted, so the returned N is always 0.
+    ''' Count is zeroed first and these replacements are not counted, so the returned Count is
+    ''' always 0.
     ''' </summary>
-    Public Function CorrectTimes(ByVal ctT As T)
-        ctT.N = 0
-        Dim Result As T = ctT
+    Public Function CorrectTimes(ByVal ctT As CorrectionResult)
+        ctT.Count = 0
+        Dim Result As CorrectionResult = ctT
         For i = 0 To 9
             ' Joins a colon and a following digit, so "10: 30" becomes "10:30". This undoes a
             ' space the loop above adds when ":" is in the AddSpaceAfter list.
-            Result.T1 = Replace(Result.T1, ": " & i, ":" & i)
+            Result.Text = Replace(Result.Text, ": " & i, ":" & i)
         Next
-        Result.T1 = Replace(Result.T1, ", 0", ",0")
-        T3.N = T3.N + Result.N
+        Result.Text = Replace(Result.Text, ", 0", ",0")
+        RunningTotal.Count = RunningTotal.Count + Result.Count
         Return Result
     End Function
 
-    Public Function G2ReplaceEverywhere(ByVal T2 As T) As T
-        T2.N = 0
+    Public Function ReplaceEverywhere(ByVal T2 As CorrectionResult) As CorrectionResult
+        T2.Count = 0
         Dim I As Long
         Dim L As Long = 0
         Dim FoundStr, ReplaceWithStr As String
@@ -449,41 +450,41 @@ Module mdlEZCorrect
             FoundStr = RequiredSpellFiles.ReplaceEverywhereFind(I)
             ' Plain substring replacement with no word-boundary check, so a find string also
             ' matches inside longer words.
-            If InStr(T2.T1, FoundStr) > 0 Then
+            If InStr(T2.Text, FoundStr) > 0 Then
                 ReplaceWithStr = RequiredSpellFiles.ReplaceEverywhereReplace(I)
-                T2.N = T2.N + NumOf(T2.T1, FoundStr)
-                T2.T1 = Replace(T2.T1, FoundStr, ReplaceWithStr)
+                T2.Count = T2.Count + NumOf(T2.Text, FoundStr)
+                T2.Text = Replace(T2.Text, FoundStr, ReplaceWithStr)
             End If
         Next
         Return T2
     End Function
 
-    Public Function G3SpaceAfterPunctuations(ByVal Txt As T) As T
+    Public Function SpaceAfterPunctuations(ByVal Txt As CorrectionResult) As CorrectionResult
         Dim I As Long
         Dim Z As Long = 0
         Dim S1 As String
-        Txt.N = 0
-        G3SpaceAfterPunctuations = Txt
+        Txt.Count = 0
+        SpaceAfterPunctuations = Txt
         For I = Z To RequiredSpellFiles.AddSpaceAfterArray.Length - 1
-            S1 = G3SpaceAfterPunctuations.T1
-            G3SpaceAfterPunctuations.T1 = Replace(G3SpaceAfterPunctuations.T1, RequiredSpellFiles.AddSpaceAfterArray(I), RequiredSpellFiles.AddSpaceAfterArray(I) & " ")
+            S1 = SpaceAfterPunctuations.Text
+            SpaceAfterPunctuations.Text = Replace(SpaceAfterPunctuations.Text, RequiredSpellFiles.AddSpaceAfterArray(I), RequiredSpellFiles.AddSpaceAfterArray(I) & " ")
             ' The first Replace also pads marks that already had a space, so the doubled space
             ' is collapsed back to one.
-            G3SpaceAfterPunctuations.T1 = Replace(G3SpaceAfterPunctuations.T1, RequiredSpellFiles.AddSpaceAfterArray(I) & "  ", RequiredSpellFiles.AddSpaceAfterArray(I) & " ")
+            SpaceAfterPunctuations.Text = Replace(SpaceAfterPunctuations.Text, RequiredSpellFiles.AddSpaceAfterArray(I) & "  ", RequiredSpellFiles.AddSpaceAfterArray(I) & " ")
             ' Counts corrections as the net growth in length. For example, "a,b, c" becomes
-            ' "a, b, c", 1 longer, so N goes up by 1 for ",".
-            G3SpaceAfterPunctuations.N = G3SpaceAfterPunctuations.N + Len(G3SpaceAfterPunctuations.T1) - Len(S1)
+            ' "a, b, c", 1 longer, so Count goes up by 1 for ",".
+            SpaceAfterPunctuations.Count = SpaceAfterPunctuations.Count + Len(SpaceAfterPunctuations.Text) - Len(S1)
         Next
         ' Takes out the space in front of a double quote that is followed by a period, comma,
         ' space, ? or !, treating that quote as a closing one.
-        G3SpaceAfterPunctuations.T1 = Replace(G3SpaceAfterPunctuations.T1, " """ & ".", """" & ".")
-        G3SpaceAfterPunctuations.T1 = Replace(G3SpaceAfterPunctuations.T1, " """ & ",", """" & ",")
-        G3SpaceAfterPunctuations.T1 = Replace(G3SpaceAfterPunctuations.T1, " """ & " ", """" & " ")
-        G3SpaceAfterPunctuations.T1 = Replace(G3SpaceAfterPunctuations.T1, " """ & "?", """" & "?")
-        G3SpaceAfterPunctuations.T1 = Replace(G3SpaceAfterPunctuations.T1, " """ & "!", """" & "!")
-        ' Only the text is taken from CorrectTimes, which returns N as 0, so this stage keeps its
+        SpaceAfterPunctuations.Text = Replace(SpaceAfterPunctuations.Text, " """ & ".", """" & ".")
+        SpaceAfterPunctuations.Text = Replace(SpaceAfterPunctuations.Text, " """ & ",", """" & ",")
+        SpaceAfterPunctuations.Text = Replace(SpaceAfterPunctuations.Text, " """ & " ", """" & " ")
+        SpaceAfterPunctuations.Text = Replace(SpaceAfterPunctuations.Text, " """ & "?", """" & "?")
+        SpaceAfterPunctuations.Text = Replace(SpaceAfterPunctuations.Text, " """ & "!", """" & "!")
+        ' Only the text is taken from CorrectTimes, which returns Count as 0, so this stage keeps its
         ' count.
-        G3SpaceAfterPunctuations.T1 = CorrectTimes(G3SpaceAfterPunctuations).T1
+        SpaceAfterPunctuations.Text = CorrectTimes(SpaceAfterPunctuations).Text
     End Function
 
     ''' <summary>
@@ -686,7 +687,7 @@ Module mdlEZCorrect
         Array.ConstrainedCopy(TA, 0, RequiredSpellFiles.PunctuationsArray, S, Z + 1)
     End Sub
 
-    Public Sub Get1SpellArrays()
+    Public Sub GetSpellArrays()
         Try
             GetLanguageFolders()
             RequiredSpellFiles.strLang1Dictionaries = GetFilesString(RequiredSpellFiles.Lang1DictionariesFolder, "*.txt")
@@ -713,10 +714,10 @@ Module mdlEZCorrect
     End Sub
 
     ''' <summary>
-    ''' Builds paths from SpellFolder, which is set only in Get1SpellArrays. PopulateAll must
+    ''' Builds paths from SpellFolder, which is set only in GetSpellArrays. PopulateAll must
     ''' call that first.
     ''' </summary>
-    Public Sub Get2FarsiSpecial()
+    Public Sub GetFarsiSpecial()
         FarsiSpecial.NFAfter = SpellFolder & "Farsi\NFAfter.txt"
         FarsiSpecial.NFAfterHeh = SpellFolder & "Farsi\NFAfterHeh.txt"
         FarsiSpecial.NFBefore = SpellFolder & "Farsi\NFBefore.txt"
@@ -738,8 +739,8 @@ Module mdlEZCorrect
     End Sub
 
     Public Sub PopulateAll()
-        Get1SpellArrays()
-        Get2FarsiSpecial()
+        GetSpellArrays()
+        GetFarsiSpecial()
     End Sub
 
     Public Structure FarsiSpecialFiles
@@ -804,11 +805,11 @@ Module mdlEZCorrect
     End Structure
 
     ''' <summary>
-    ''' T1 holds the text and N the corrections counted by the last stage that returned it.
+    ''' Text holds the text and Count the corrections counted by the last stage that returned it.
     ''' </summary>
-    Public Structure T
-        Public T1 As String
-        Public N As Long
+    Public Structure CorrectionResult
+        Public Text As String
+        Public Count As Long
     End Structure
 
 End Module

@@ -7,12 +7,12 @@ Public Class EZCorrectTests
 
     <Fact>
     Public Sub CorrectAllMendsWordsSpacingAndCapitals()
-        Dim t As T
-        t.T1 = "this is teh test,hello world. recieve it" & vbLf & "new line"
+        Dim t As CorrectionResult
+        t.Text = "this is teh test,hello world. recieve it" & vbLf & "new line"
         ' The auto-correct list of the tests has a blank line between its two rows.
         t = UI.Run(Function() CorrectAll(t, , False))
-        Assert.Equal("this is the test, hello world. Receive it" & vbLf & "New line", t.T1)
-        Assert.True(t.N >= 4)
+        Assert.Equal("this is the test, hello world. Receive it" & vbLf & "New line", t.Text)
+        Assert.True(t.Count >= 4)
         Assert.Contains("Language 1 Auto-Correct: 2", LogReport)
     End Sub
 
