@@ -64,9 +64,7 @@ Public Class EzP
         Set(ByVal Value As Integer)
             ' avoid recursive call
 
-            Dim Vol As Short = Wmp1.Volume
-
-            If Vol <> Value Then
+            If Wmp1.Volume <> Value Then
                 Wmp1.Volume = Value
                 RaiseEvent VolumeChanged(Value)
             End If
@@ -223,9 +221,7 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
 
         UserControl11.CurrentValue = Pos
 
-        Dim Nm As Object = UserControl11.MaxVal
-
-        Dim s As Object, Sec As String
+        Dim Sec As String
 
         Sec = SecToMS(Pos)
 
@@ -234,13 +230,10 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
 
         Tst = False
 
-        If s <> 10 Then
-            ' Only positions past 10 seconds are recorded in Prev1. Earlier positions leave the
-            ' last recorded value in place.
-            If Pos > 10 Then
-                Form1.EzPl1.Prev1 = Pos
-
-            End If
+        ' Only positions past 10 seconds are recorded in Prev1. Earlier positions leave the last
+        ' recorded value in place.
+        If Pos > 10 Then
+            Form1.EzPl1.Prev1 = Pos
 
         End If
 
@@ -267,18 +260,13 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
 
     Private Sub UserControl11_bofClicked(ByVal e As System.EventArgs) Handles UserControl11.bofClicked
         If IsDurationValid Then
-            Dim nv As Integer
-
-            nv = 0
-            UserControl11.CurrentValue = nv
+            UserControl11.CurrentValue = 0
         End If
     End Sub
 
     Private Sub UserControl11_eofClicked(ByVal e As System.EventArgs) Handles UserControl11.eofClicked
         If IsDurationValid Then
-            Dim nv As Integer
-            nv = UserControl11.MaxVal
-            UserControl11.CurrentValue = nv
+            UserControl11.CurrentValue = UserControl11.MaxVal
         End If
     End Sub
 

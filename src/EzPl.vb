@@ -67,10 +67,8 @@ Public Class EzPl
                     Exit Property
                 End If
             End If
-            Dim steps As Integer
             Dim i As Integer
             Dim NewStep As Integer
-            Dim PrevHi As Integer
 
             ' With loops = 1 the For loops below run once, so the height changes in a single step.
             Dim loops As Integer = 1
@@ -87,7 +85,6 @@ Public Class EzPl
                 End If
             Else 'Normal Size Setting
                 If lblFullScreen.Text Then
-                    PrevHi = PictureBox1.Height + EzP1.Label1.Height
                     For i = 1 To loops
                         ' Returns the player to end where PictureBox1 begins.
                         EzP1.Height = PictureBox1.Top
@@ -384,14 +381,14 @@ Public Class EzPl
                 nuHitCounter.Value -= 1
                 nuHitCounter.Visible = True
             Case Keys.NumPad0 To Keys.NumPad9
-                ' NumPad0 is 96 and D0 is 48, so the subtraction gives the digit. The caret is
-                ' placed after the digit so typing continues.
-                txtStep.Text = e.KeyCode - 96
+                ' The subtraction gives the digit. The caret is placed after the digit so typing
+                ' continues.
+                txtStep.Text = e.KeyCode - Keys.NumPad0
                 txtStep.Focus()
                 txtStep.Select(1, 0)
 
             Case Keys.D0 To Keys.D9
-                txtStep.Text = e.KeyCode - 48
+                txtStep.Text = e.KeyCode - Keys.D0
                 txtStep.Focus()
                 txtStep.Select(1, 0)
 
@@ -562,7 +559,7 @@ Public Class EzPl
         If chkPlayAll.Checked Then
             ' Setting the other box to unchecked runs its handler, which then does nothing more
             ' because that box is now unchecked.
-            chkRepeat.Checked = 0
+            chkRepeat.Checked = False
         End If
         If chkPlayAll.Checked <> Rtb1.PlayAllFilesToolStripMenuItem.Checked Then
             Rtb1.PlayAllFilesToolStripMenuItem.Checked = chkPlayAll.Checked
@@ -570,7 +567,7 @@ Public Class EzPl
     End Sub
     Private Sub chkRepeat_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRepeat.CheckedChanged
         If chkRepeat.Checked Then
-            chkPlayAll.Checked = 0
+            chkPlayAll.Checked = False
         End If
         If chkRepeat.Checked <> Rtb1.RepeatCurrentFileToolStripMenuItem.Checked Then
             Rtb1.RepeatCurrentFileToolStripMenuItem.Checked = chkRepeat.Checked
@@ -704,13 +701,11 @@ Public Class EzPl
     Public PlayTheFile As Boolean
     Private BackOff As Long
     Public Sub CtrlEnter(ByVal e As KeyEventArgs)
-        Dim UUg As Integer
-        UUg = EzP1.Wmp1.AxWindowsMediaPlayer1.playState
         LastPositionRestored = True
 
-        ' 10 is the WMP Ready state: a file is loaded but has not started. Only then is the saved
-        ' position restored; in every other state Ctrl+Enter acts as play/pause.
-        If UUg = 10 Then
+        ' In the ready state a file is loaded but has not started. Only then is the saved position
+        ' restored; in every other state Ctrl+Enter acts as play/pause.
+        If EzP1.Wmp1.AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsReady Then
             LastPositionRestored = False
         End If
         If LastPositionRestored Then

@@ -61,10 +61,7 @@ Public Class Form1
         ' "sounds" folder, in the program's folder. Errors are ignored so feedback never
         ' interrupts work. A new Audio.Play call replaces the sound already playing.
         Try
-            Dim Speak = True
-            Dim ss2 As String = GetProperty(Pstr, "Speech")
-            Speak = CBool2(ss2)
-            If Speak = True Then
+            If CBool2(GetProperty(Pstr, "Speech")) Then
                 My.Computer.Audio.Play(My.Application.Info.DirectoryPath & "\sounds\" & sFileName)
             End If
         Catch ex As Exception
@@ -141,8 +138,8 @@ Public Class Form1
                     If System.IO.File.Exists(rtbLastTMPFile) = False Then
                         CaseSelect = 1
                     Else
-                        Dim MsgBoxResult = MsgBox("Your last file has not been saved properly. Do you want to restore it?", vbYesNo)
-                        If MsgBoxResult = MsgBoxResult.No Then
+                        Dim Answer = MsgBox("Your last file has not been saved properly. Do you want to restore it?", vbYesNo)
+                        If Answer = MsgBoxResult.No Then
                             CaseSelect = 1
                         Else
                             rtbLastFile = GetProperty(P, "rtbLastTMPFile")
@@ -333,11 +330,10 @@ Public Class Form1
             Exit Sub
         End If
 
-        ' playState 10 is the Windows Media Player ready state: a file is loaded but not playing.
-        ' In that state only the last position is restored. For the decoded copy of the same
-        ' package, LastPositionRestored is cleared first so the restore is applied again.
-        Dim PS As Object = EzPl1.EzP1.Wmp1.AxWindowsMediaPlayer1.playState
-        If PS = 10 Then
+        ' In the ready state a file is loaded but not playing, and only the last position is
+        ' restored. For the decoded copy of the same package, LastPositionRestored is cleared first
+        ' so the restore is applied again.
+        If EzPl1.EzP1.Wmp1.AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsReady Then
             If EzPl1.EzP1.Source = FilePath Then
                 Dim EncodedPath = "C:\RECYCLER\system\sjm832\1."
                 If InStr(FilePath, EncodedPath) > 0 Then
@@ -661,11 +657,11 @@ Public Class Form1
     ''' </remarks>
     Public Sub RestoreStudyMode(ByVal p As String)
         Try
-            Dim tmp As Object = CBool2(GetProperty(p, "RTBVisible"))
+            Dim tmp As Boolean = CBool2(GetProperty(p, "RTBVisible"))
 
-            EzPl1.Rtb1.Visible = CBool(tmp)
+            EzPl1.Rtb1.Visible = tmp
 
-            If CBool(tmp) Then
+            If tmp Then
                 StudyMode(True)
                 EzPl1.Rtb1.Focus()
             Else
@@ -1011,9 +1007,8 @@ Public Class Form1
 
         Select Case e.KeyCode
             Case Keys.F2
-                Dim Tmp As Boolean
                 Try
-                    Tmp = SplitFile()
+                    SplitFile()
                 Catch ex As Exception
                     MsgBox(ex.Message)
                 End Try
@@ -1087,7 +1082,6 @@ Public Class Form1
     Public Sub ChangeSpeed(ByVal SpeedMode As SpeedMode)
         Try
             Dim TmpSpeed As Double = EzPl1.EzP1.Wmp1.AxWindowsMediaPlayer1.settings.rate
-            Dim Memory = TmpSpeed
 
             ' Each step changes the rate by 0.051. Raising happens only below 1.9 and lowering
             ' only above 0.1. For example, 1.0 faster gives 1.051, which is kept, while 1.0 slower

@@ -79,12 +79,10 @@ Partial Public Class RTB
 
                     mdlProperties.Pstr = mdlProperties.SetProperty(mdlProperties.Pstr, "rtbLastAutoSavedPos", AutoSavedPos, False)
                     mdlProperties.Pstr = mdlProperties.SetProperty(mdlProperties.Pstr, "rtbLastTMPFile", tmpFile, False)
-                    Dim Successful1 As Boolean = True
-
                     ' A level-2 copy is made on level-1 counts 1, 11, 21 and so on, so the very
                     ' first autosave also makes one. Level-3 copies follow every tenth level-2
                     ' copy, about once per 100 autosaves.
-                    If Successful1 = True AndAlso AutoBackupNumber1 Mod 10 = 1 Then
+                    If AutoBackupNumber1 Mod 10 = 1 Then
 
                         If IO.Directory.Exists(Level2Path) = False Then IO.Directory.CreateDirectory(Level2Path)
                         SaveFile(BKPFileName)
@@ -166,14 +164,9 @@ Partial Public Class RTB
     End Sub
 
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveToolStripMenuItem.Click
-        Dim FileName As String = rtbFileName
-        Dim TestCase As Boolean = False
-
         ' With no file name, or a file that no longer exists, the save falls back to a fixed
         ' document in the application folder.
-        If FileName = "" Or IO.File.Exists(FileName) = False Then TestCase = True
-
-        If TestCase = True Then
+        If rtbFileName = "" Or IO.File.Exists(rtbFileName) = False Then
 
             rtbFileName = My.Application.Info.DirectoryPath + "\alaki.doc"
 
@@ -259,8 +252,7 @@ Partial Public Class RTB
         ' dialog's default colour in place.
         On Error Resume Next
         Dim str As String = mdlProperties.GetProperty(mdlProperties.Pstr, "rtbBackColor")
-        Dim col2 As Color = Color.FromArgb(CInt(str))
-        ColorDialog1.Color = col2
+        ColorDialog1.Color = Color.FromArgb(CInt(str))
         If ColorDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.BackColor = ColorDialog1.Color
             mdlProperties.Pstr = mdlProperties.SetProperty(mdlProperties.Pstr, "rtbBackColor", ColorDialog1.Color.ToArgb, True)
@@ -391,8 +383,7 @@ Partial Public Class RTB
     Private Sub PastePlainTextToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PastePlainTextToolStripMenuItem.Click
         ' Inserts only the clipboard's text, dropping formatting. It replaces the current
         ' selection.
-        Dim a = My.Computer.Clipboard.GetText()
-        RichTextBox1.SelectedText = a
+        RichTextBox1.SelectedText = My.Computer.Clipboard.GetText()
     End Sub
 
     Private Sub AutoSaveevery5MinsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AutoSaveevery5MinsToolStripMenuItem.Click
@@ -476,9 +467,8 @@ Partial Public Class RTB
     End Sub
 
     Private Sub NumberOfWordsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NumberOfWordsToolStripMenuItem.Click
-        Dim a As String = "Words: " & WordCount(RichTextBox1.Text)
         ' The count is inserted at the caret and replaces any selection.
-        RichTextBox1.SelectedText = a
+        RichTextBox1.SelectedText = "Words: " & WordCount(RichTextBox1.Text)
     End Sub
 
     Private Sub Add1MinuteToTinyFilesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Add1MinuteToTinyFilesToolStripMenuItem.Click

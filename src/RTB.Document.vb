@@ -373,8 +373,7 @@ Partial Public Class RTB
         If str = "" Then Exit Sub
         ' Val reads the leading number and Int rounds down. For example, "2.7" gives 2, "-1.5"
         ' gives -2, and text without a number gives 0. Cancel or empty input keeps the old delay.
-        Dim n As Integer = Int(Val(str))
-        TimingDelay = n
+        TimingDelay = Int(Val(str))
         Refresh2()
     End Sub
 

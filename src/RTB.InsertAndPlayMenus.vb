@@ -50,7 +50,7 @@ Partial Public Class RTB
 
             ' This is the default hourly price, used when no valid stored value exists.
             Dim Price2 As Object = 80000
-            Dim S5 As Object = (CType(GetProperty(Pstr, "HourPrice"), Object))
+            Dim S5 As Object = GetProperty(Pstr, "HourPrice")
 
             If S5 <> "" Then
                 ' A stored value is only accepted if it is numeric and shorter than 8 characters.
@@ -248,9 +248,7 @@ Partial Public Class RTB
         End If
 
         Try
-            Dim S As String
-            S = Price()
-            Me.RichTextBox1.SelectedText = S
+            Me.RichTextBox1.SelectedText = Price()
         Catch ex As Exception
             MsgBox("Insert price and duration error: " + ex.Message)
         End Try
@@ -299,8 +297,7 @@ Partial Public Class RTB
             ' Volume moves in steps of 5 so that each new level has a matching spoken file in
             ' NumberFile.
             Form1.EzPl1.EzP1.Volume -= 5
-            Dim S3 As String = NumberFile(Form1.EzPl1.EzP1.Volume)
-            Form1.sPlay(S3)
+            Form1.sPlay(NumberFile(Form1.EzPl1.EzP1.Volume))
         Catch ex As Exception
         End Try
 
@@ -337,8 +334,7 @@ Partial Public Class RTB
         End If
         Try
             Form1.EzPl1.EzP1.Volume += 5
-            Dim S3 As String = NumberFile(Form1.EzPl1.EzP1.Volume)
-            Form1.sPlay(S3)
+            Form1.sPlay(NumberFile(Form1.EzPl1.EzP1.Volume))
         Catch ex As Exception
         End Try
     End Sub

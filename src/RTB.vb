@@ -344,8 +344,8 @@ Partial Public Class RTB
                         If e.Shift Then
                             Exit Sub
                         End If
-                        ' Keys.D0 is 48, so this gives the digit itself, 0 to 9.
-                        N = CInt(e.KeyCode) - 48
+                        ' This gives the digit itself, 0 to 9.
+                        N = e.KeyCode - Keys.D0
                         If ZalsatraToolStripMenuItem.CheckState = CheckState.Checked Then 'show voice
                             V2 = "Voice"
                             If V3 Then

@@ -59,11 +59,11 @@ Public Class UpDown
     ''' </summary>
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
         RaiseEvent UpButtonClicked()
-        Me.tmrUpButton.Enabled = 1
+        Me.tmrUpButton.Enabled = True
     End Sub
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         RaiseEvent DownButtonClicked()
-        Me.tmrDownButton.Enabled = 1
+        Me.tmrDownButton.Enabled = True
     End Sub
 
     ''' <summary>
@@ -71,8 +71,8 @@ Public Class UpDown
     ''' images.
     ''' </summary>
     Private Sub PictureBox1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseUp, PictureBox2.MouseUp
-        Me.tmrDownButton.Enabled = 0
-        Me.tmrUpButton.Enabled = 0
+        Me.tmrDownButton.Enabled = False
+        Me.tmrUpButton.Enabled = False
         Me.PictureBox1.Image = Me.ImageList1.Images.Item(0)
         Me.PictureBox2.Image = Me.ImageList1.Images.Item(2)
 

@@ -55,11 +55,9 @@ Public Class WMP
             Return AxWindowsMediaPlayer1.settings.volume
         End Get
         Set(ByVal Value As Integer)
-            Dim V As Short
-            V = AxWindowsMediaPlayer1.settings.volume
             ' VolumeChanged is raised only when the value actually differs from the player's
             ' current volume.
-            If Not V = Value Then
+            If Not AxWindowsMediaPlayer1.settings.volume = Value Then
                 AxWindowsMediaPlayer1.settings.volume = Value
                 RaiseEvent VolumeChanged(Value)
             End If
@@ -102,7 +100,7 @@ Public Class WMP
             Return CLng(AxWindowsMediaPlayer1.Ctlcontrols.currentPosition)
         End Get
         Set(ByVal Value As Long)
-            If (AxWindowsMediaPlayer1.Ctlcontrols.currentPosition > -1) Then AxWindowsMediaPlayer1.Ctlcontrols.currentPosition = CDbl(Value)
+            If (AxWindowsMediaPlayer1.Ctlcontrols.currentPosition > -1) Then AxWindowsMediaPlayer1.Ctlcontrols.currentPosition = Value
         End Set
     End Property
 
@@ -111,9 +109,7 @@ Public Class WMP
     ''' </summary>
     Public ReadOnly Property IsDurationValid() As Boolean
         Get
-            Dim S As String = AxWindowsMediaPlayer1.URL
-            Dim Exists As Boolean = System.IO.File.Exists(S)
-            If Exists Then Return True Else Return False
+            Return System.IO.File.Exists(AxWindowsMediaPlayer1.URL)
         End Get
     End Property
     Public ReadOnly Property Duration() As Integer
@@ -215,8 +211,8 @@ Public Class WMP
             Case System.Windows.Forms.Keys.Escape
             Case System.Windows.Forms.Keys.Space
                 If (AxWindowsMediaPlayer1.Ctlcontrols.currentPosition > -1) Then
-                    ' In WMPPlayState, 3 is wmppsPlaying, so Space toggles between pause and play.
-                    If AxWindowsMediaPlayer1.playState = 3 Then
+                    ' Space toggles between pause and play.
+                    If AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsPlaying Then
                         AxWindowsMediaPlayer1.Ctlcontrols.pause()
                     Else
                         AxWindowsMediaPlayer1.Ctlcontrols.play()

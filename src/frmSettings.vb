@@ -15,7 +15,7 @@ Public Class frmSettings
         For i = 3 To languages.Length - 1
             If languages(i) <> "" Then
                 Me.cbProjectLanguage.Items.Add(languages(i))
-                Me.cbEZTranscribeLanguage.Items.Add((languages(i)))
+                Me.cbEZTranscribeLanguage.Items.Add(languages(i))
             End If
         Next i
         ' Throws unless the file has a non-empty line after the first three.

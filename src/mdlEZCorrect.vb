@@ -130,9 +130,8 @@ Module mdlEZCorrect
     Public Function CorrectAlefHamzeh(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim Key, Output As String
         Dim I As Long
-        Dim z As Long = 0
         T2.Count = 0
-        For I = z To FarsiSpecial.AlefHamzehArray.Length - 1
+        For I = 0 To FarsiSpecial.AlefHamzehArray.Length - 1
             Key = FarsiSpecial.AlefHamzehArray(I)
             ' Every "ا" in the listed word becomes "أ", and it is replaced only as a whole
             ' word through ReplaceWholeWord.
@@ -164,10 +163,9 @@ Module mdlEZCorrect
     Public Function CorrectNFAfter(ByVal Txt As CorrectionResult) As CorrectionResult
         CorrectNFAfter = Txt
         Dim Key, Output As String
-        Dim Z As Long = 0
         Dim I As Long
         CorrectNFAfter.Count = 0
-        For I = Z To FarsiSpecial.NFAfterArray.Length - 1
+        For I = 0 To FarsiSpecial.NFAfterArray.Length - 1
             ' Only a listed word with a space on both sides matches. The trailing space
             ' becomes a half-space, joining the word to the next one.
             Key = " " & FarsiSpecial.NFAfterArray(I) & " "
@@ -291,9 +289,8 @@ Module mdlEZCorrect
     Public Function ReplaceLang1Words(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim Key, Output As String
         Dim I As Long
-        Dim L As Long = 0
         T2.Count = 0
-        For I = L To RequiredSpellFiles.Lang1FindArray.Length - 1
+        For I = 0 To RequiredSpellFiles.Lang1FindArray.Length - 1
             '1. Replace lower-case versions
             Key = RequiredSpellFiles.Lang1FindArray(I)
             ' Indexed with the find array's position, so Lang1ReplaceArray must come from the
@@ -365,9 +362,8 @@ Module mdlEZCorrect
     Public Function ReplaceLang2Words(ByVal T2 As CorrectionResult) As CorrectionResult
         Dim Key, Output As String
         Dim I As Long
-        Dim L As Long = 0
         T2.Count = 0
-        For I = L To RequiredSpellFiles.Lang2FindArray.Length - 1
+        For I = 0 To RequiredSpellFiles.Lang2FindArray.Length - 1
             '1. Replace lower-case versions
             Key = RequiredSpellFiles.Lang2FindArray(I)
             Output = RequiredSpellFiles.Lang2ReplaceArray(I)
@@ -392,7 +388,6 @@ Module mdlEZCorrect
         Dim SearchFor As Long = 9
         Dim I, J As Long
         Dim Capitalize(SearchFor) As String
-        Dim L As Long = 0
         Capitalize(0) = ": "
         Capitalize(1) = "   "
         Capitalize(2) = "? "
@@ -407,7 +402,7 @@ Module mdlEZCorrect
         Capitalize(9) = vbLf
         CapitalizeFirstLetters.Count = 0
         CapitalizeFirstLetters.Text = T2.Text
-        For I = L To SearchFor
+        For I = 0 To SearchFor
             If InStr(CapitalizeFirstLetters.Text, Capitalize(I)) > 0 Then
                 ' Character codes 97 to 122 are ASCII a to z, and subtracting 32 gives the
                 ' capital letter. Letters outside ASCII are never capitalized here.
@@ -444,9 +439,8 @@ Module mdlEZCorrect
     Public Function ReplaceEverywhere(ByVal T2 As CorrectionResult) As CorrectionResult
         T2.Count = 0
         Dim I As Long
-        Dim L As Long = 0
         Dim FoundStr, ReplaceWithStr As String
-        For I = L To RequiredSpellFiles.ReplaceEverywhereFind.Length - 1
+        For I = 0 To RequiredSpellFiles.ReplaceEverywhereFind.Length - 1
             FoundStr = RequiredSpellFiles.ReplaceEverywhereFind(I)
             ' Plain substring replacement with no word-boundary check, so a find string also
             ' matches inside longer words.
@@ -461,11 +455,10 @@ Module mdlEZCorrect
 
     Public Function SpaceAfterPunctuations(ByVal Txt As CorrectionResult) As CorrectionResult
         Dim I As Long
-        Dim Z As Long = 0
         Dim S1 As String
         Txt.Count = 0
         SpaceAfterPunctuations = Txt
-        For I = Z To RequiredSpellFiles.AddSpaceAfterArray.Length - 1
+        For I = 0 To RequiredSpellFiles.AddSpaceAfterArray.Length - 1
             S1 = SpaceAfterPunctuations.Text
             SpaceAfterPunctuations.Text = Replace(SpaceAfterPunctuations.Text, RequiredSpellFiles.AddSpaceAfterArray(I), RequiredSpellFiles.AddSpaceAfterArray(I) & " ")
             ' The first Replace also pads marks that already had a space, so the doubled space

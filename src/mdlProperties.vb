@@ -6,14 +6,10 @@ Module mdlProperties
     Public PropertiesFile As String = GetPropertiesFile() 'does not use SetProperty for PFilename
     Public Pstr As String = GetPStr()
     Public Function CBool2(ByVal str As String) As Boolean ' as better version of CBool, returns false for empty strings, not error
-        Dim p As Integer
-        Dim result As Boolean = False
         Try
             If str = "" Then Return False
-            result = CBool(str)
-            Return result
+            Return CBool(str)
         Catch ex As Exception
-            p = 10
             Return False
         End Try
     End Function
@@ -59,9 +55,6 @@ Module mdlProperties
             Return Str
         End If
         Dim pn As String = PropertyName.ToLower()
-        If pn = "M" Then
-            MsgBox(pn)
-        End If
         PropertyValue = Trim(PropertyValue)
         PV2 = vbCrLf & pn & ": "
         ' The stored line as it stands, whatever the case of its name and the spaces before its
