@@ -23,12 +23,12 @@ Public Class EzP
 
     Function Extension(ByVal FileName As String) As String
 
-        Dim bb As Integer
+        Dim ExtLength As Integer
         ' Counts the characters after the last dot. For "clip.mp3", 8 - 5 = 3 gives "mp3". With no
         ' dot InStrRev returns 0, so the whole name comes back.
-        bb = FileName.Length - InStrRev(FileName, ".")
+        ExtLength = FileName.Length - InStrRev(FileName, ".")
 
-        Extension = Microsoft.VisualBasic.Right(FileName, bb)
+        Extension = Microsoft.VisualBasic.Right(FileName, ExtLength)
 
     End Function
 
@@ -211,12 +211,12 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
         PlaceAll()
     End Sub
 
-    Dim Tst As Boolean
+    Dim UpdatingSeekBar As Boolean
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim Pos As Long
-        ' Tst stays True while the tick moves the seek bar, so ValChanged does not seek the player
+        ' UpdatingSeekBar stays True while the tick moves the seek bar, so ValChanged does not seek the player
         ' back to the position just read.
-        Tst = True
+        UpdatingSeekBar = True
         Pos = CurPos
 
         UserControl11.CurrentValue = Pos
@@ -228,7 +228,7 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
 
         Label1.Text = Sec
 
-        Tst = False
+        UpdatingSeekBar = False
 
         ' Only positions past 10 seconds are recorded in Prev1. Earlier positions leave the last
         ' recorded value in place.
@@ -273,7 +273,7 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
     Private Sub UserControl11_ValChanged(ByVal Value As Integer) Handles UserControl11.ValChanged
         ' Seeks only for user moves of the bar. Seeking on the timer's own updates would seek
         ' every 500 ms.
-        If Tst = False Then
+        If UpdatingSeekBar = False Then
             CurPos = UserControl11.CurrentValue
         End If
     End Sub
@@ -292,9 +292,9 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
                 Dur = Duration
                 Label2.Text = SecToMS(Dur)
                 ' The bar re-applies its value when the maximum changes; that is no user's seek.
-                Tst = True
+                UpdatingSeekBar = True
                 UserControl11.MaxVal = Dur
-                Tst = False
+                UpdatingSeekBar = False
 
                 Timer1.Enabled = True
         End Select

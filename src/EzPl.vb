@@ -2,8 +2,8 @@ Public Class EzPl
     Inherits System.Windows.Forms.UserControl
     Private LastPos2 As Long
     Private intInterval As Integer
-    Private L1 As Integer
-    Private L2 As Integer
+    Private IdleTicks As Integer
+    Private MouseMoves As Integer
     Private intDelay As Integer
     Private intOffset As Integer
     Private MouseIsMoving As Boolean
@@ -368,7 +368,7 @@ Public Class EzPl
 
         RaiseEvent Forward()
     End Sub
-    Private Sub Panel1_NextButtonCliced() Handles Panel1.NextButtonCliced
+    Private Sub Panel1_NextButtonCliced() Handles Panel1.NextButtonClicked
         RaiseEvent NextFile()
     End Sub
     Private Sub Panel1_PanelKeyDown(ByVal e As KeyEventArgs) Handles Panel1.PanelKeyDown
@@ -735,14 +735,14 @@ Public Class EzPl
     End Sub
     Private Sub EzP1_MouseMve() Handles EzP1.MouseMve
         ' Only every 36th mouse move event counts, so small jitter does not bring the panel back.
-        L2 += 1
-        If L2 > 35 Then
-            L2 = 0
+        MouseMoves += 1
+        If MouseMoves > 35 Then
+            MouseMoves = 0
             If AutoHidePanel Then
                 If FullWindow Then FullWindow = False
                 If tmrFullWindow.Enabled = False Then tmrFullWindow.Enabled = True
                 ' Resets the idle count so hiding starts over from zero ticks.
-                L1 = 0
+                IdleTicks = 0
             End If
         End If
     End Sub
@@ -752,10 +752,10 @@ Public Class EzPl
             ' starts it again.
             tmrFullWindow.Enabled = False
         Else
-            L1 += 1
+            IdleTicks += 1
             ' With the 1300 ms interval, the panel hides on the third idle tick, about 3.9 s after
             ' the last counted mouse movement.
-            If L1 > 2 Then
+            If IdleTicks > 2 Then
                 FullWindow = True
             End If
         End If

@@ -18,7 +18,7 @@ Public Class Panel
     Public Event BButtonClicked()
     Public Event FButtonClicked()
     Public Event PrevButtonClicked()
-    Public Event NextButtonCliced()
+    Public Event NextButtonClicked()
     Public Event EscPressed()
     Public Event AltEnterPressed()
     Public Event PanelKeyDown(ByVal e As KeyEventArgs)
@@ -95,7 +95,7 @@ Public Class Panel
             Case Keys.Up
                 RaiseEvent PrevButtonClicked()
             Case Keys.Down
-                RaiseEvent NextButtonCliced()
+                RaiseEvent NextButtonClicked()
             Case Keys.Space
                 TogglePPStatus()
             Case Keys.Escape
@@ -131,7 +131,7 @@ Public Class Panel
             Case 3 : RaiseEvent BButtonClicked()
             Case 5 : RaiseEvent FButtonClicked()
             Case 1 : RaiseEvent PrevButtonClicked()
-            Case 7 : RaiseEvent NextButtonCliced()
+            Case 7 : RaiseEvent NextButtonClicked()
         End Select
     End Sub
 

@@ -4,7 +4,7 @@ Partial Public Class RTB
     Inherits System.Windows.Forms.UserControl
 
     Public SendMailResult As Boolean
-    Public MSM2 As mdlSendMail.SendMailInfo
+    Public MailInfo As mdlSendMail.SendMailInfo
 
     Public Delegate Sub GotFocsEventHandler()
     Public Delegate Sub KyDownEventHandler(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
@@ -17,14 +17,14 @@ Partial Public Class RTB
     End Enum
 
     Public Structure rtbTiming
-        Public CT As Long
+        Public CurrentPosition As Long
         Public TotalDuration As Long
-        Public SC As String
-        Public CT2 As String
-        Public T2 As String
+        Public NewDashLine As String
+        Public CurrentHMS As String
+        Public TimeStamp As String
         Public CurrentTime As String
-        Public A10 As String
-        Public TD As String
+        Public Insertion As String
+        Public TotalHMS As String
         Public Farsi As Boolean
     End Structure
 
@@ -94,8 +94,8 @@ Partial Public Class RTB
             Subtitle()
         Else
             Dim T As rtbTiming = GetTiming()
-            T.A10 = vbLf + vbLf + T.CurrentTime
-            Me.RichTextBox1.SelectedText = T.A10
+            T.Insertion = vbLf + vbLf + T.CurrentTime
+            Me.RichTextBox1.SelectedText = T.Insertion
         End If
 
 
@@ -117,27 +117,27 @@ Partial Public Class RTB
 
         ' Same parsing as the hourly price: Cancel or empty input keeps the shift, text that is not
         ' a number becomes 0, and fractions are dropped.
-        Dim Answer As String = InputBox("Enter Number of Voice Shift", "Shift", CStr(P2))
-        If Answer <> "" Then P2 = Int(Val(Answer))
+        Dim Answer As String = InputBox("Enter Number of Voice Shift", "Shift", CStr(VoiceNumberShift))
+        If Answer <> "" Then VoiceNumberShift = Int(Val(Answer))
         Refresh2()
     End Sub
     Private Sub TotalMinutesToolStrip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TotalMinutesToolStrip.Click
         Dim T As rtbTiming = GetTiming()
         ' Inserts the total duration twice, as H:M and as whole minutes, inside brackets.
-        T.A10 = "[" + SecToHM(T.TotalDuration) + "] (" + SecToM(T.TotalDuration) + "min)"
-        Me.RichTextBox1.SelectedText = T.A10
+        T.Insertion = "[" + SecToHM(T.TotalDuration) + "] (" + SecToM(T.TotalDuration) + "min)"
+        Me.RichTextBox1.SelectedText = T.Insertion
 
     End Sub
     Private Sub TotalSecondsToolStrip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TotalSecondsToolStrip.Click
         Dim T As rtbTiming = GetTiming()
-        T.A10 = "[" + T.TD + "]"
-        Me.RichTextBox1.SelectedText = T.A10
+        T.Insertion = "[" + T.TotalHMS + "]"
+        Me.RichTextBox1.SelectedText = T.Insertion
 
     End Sub
     Private Sub CurrentTimeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CurrentTimeToolStripMenuItem.Click
         Dim T As rtbTiming = GetTiming()
-        T.A10 = T.CurrentTime
-        Me.RichTextBox1.SelectedText = T.A10
+        T.Insertion = T.CurrentTime
+        Me.RichTextBox1.SelectedText = T.Insertion
     End Sub
 
     Private Sub ReplaceCharacterNameToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReplaceCharacterNameToolStripMenuItem.Click
@@ -255,13 +255,13 @@ Partial Public Class RTB
     End Sub
 
     ''' <summary>
-    ''' This runs on a worker thread. MSM2 must be filled in before the worker is started. The
+    ''' This runs on a worker thread. MailInfo must be filled in before the worker is started. The
     ''' result goes into SendMailResult so that RunWorkerCompleted can read it back on the UI
     ''' thread.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
-            Me.SendMailResult = SendMail(MSM2)
+            Me.SendMailResult = SendMail(MailInfo)
         Catch ex As Exception
             MsgBox("RTB1.VB> BacgroundWorker1.DoWork> > Error: " + ex.Message)
         End Try

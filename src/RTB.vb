@@ -29,8 +29,8 @@ Partial Public Class RTB
     ''' </summary>
     Private sbPrevTime As Long
     Private tmpFile As String = ""
-    Public FF As String
-    Public FF1 As String
+    Public MailFileName As String
+    Public MailFilePath As String
 
     ''' <summary>
     ''' Eight characters, hours:minutes:seconds, so 3725 becomes "01:02:05".
@@ -129,22 +129,22 @@ Partial Public Class RTB
 
         ' TimingDelay is added in seconds to the player position, so a negative value stamps an
         ' earlier time.
-        Tm.CT = Form1.EzPl1.EzP1.Wmp1.AxWindowsMediaPlayer1.Ctlcontrols.currentPosition + TimingDelay
-        Tm.CT2 = SecToHMS(Tm.CT)
-        Tm.CurrentTime = "[" & Tm.CT2 & "]"
-        Tm.T2 = ""
+        Tm.CurrentPosition = Form1.EzPl1.EzP1.Wmp1.AxWindowsMediaPlayer1.Ctlcontrols.currentPosition + TimingDelay
+        Tm.CurrentHMS = SecToHMS(Tm.CurrentPosition)
+        Tm.CurrentTime = "[" & Tm.CurrentHMS & "]"
+        Tm.TimeStamp = ""
 
-        ' T2 stays empty unless timing is on. With Zalsatra also on, the stamp gets its own line.
+        ' TimeStamp stays empty unless timing is on. With Zalsatra also on, the stamp gets its own line.
         If TimingToolStripMenuItem.CheckState = CheckState.Checked Then
-            Tm.T2 = Tm.CurrentTime
+            Tm.TimeStamp = Tm.CurrentTime
             If ZalsatraToolStripMenuItem.CheckState = CheckState.Checked Then
-                Tm.T2 = Tm.T2 & vbLf
+                Tm.TimeStamp = Tm.TimeStamp & vbLf
             End If
         End If
 
-        Tm.SC = vbLf & "-- "
+        Tm.NewDashLine = vbLf & "-- "
         Tm.TotalDuration = Form1.EzPl1.EzP1.Duration
-        Tm.TD = SecToHMS(Tm.TotalDuration)
+        Tm.TotalHMS = SecToHMS(Tm.TotalDuration)
         Return Tm
 
     End Function
@@ -314,15 +314,15 @@ Partial Public Class RTB
                     Case Keys.M
                         If SubTitleWithCtrlGToolStripMenuItem.Checked Then
                             Subtitle()
-                            Tm.A10 = Tm.T2 & V1
+                            Tm.Insertion = Tm.TimeStamp & V1
                         Else
                             If ZalsatraToolStripMenuItem.CheckState = CheckState.Unchecked Then
-                                Tm.A10 = vbLf & vbLf & Tm.T2 & V1
+                                Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & V1
                             Else
                                 If TimingToolStripMenuItem.CheckState = CheckState.Unchecked Then
-                                    Tm.A10 = vbLf & vbLf & Tm.T2 & V1
+                                    Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & V1
                                 Else
-                                    Tm.A10 = vbLf & Tm.T2 & "Omid: "
+                                    Tm.Insertion = vbLf & Tm.TimeStamp & "Omid: "
                                 End If
 
                             End If
@@ -330,15 +330,15 @@ Partial Public Class RTB
                         End If
 
                     Case Keys.D 'D
-                        Tm.A10 = vbLf & vbLf & Tm.T2 & RandomPhrase(1, V3) & Tm.SC
+                        Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & RandomPhrase(1, V3) & Tm.NewDashLine
                     Case Keys.W 'W
                         If e.Shift Then 'word count
-                            Tm.A10 = "Words: " & WordCount(RichTextBox1.Text)
+                            Tm.Insertion = "Words: " & WordCount(RichTextBox1.Text)
                         Else
-                            Tm.A10 = vbLf & vbLf & Tm.T2 & RandomPhrase(2, V3) & Tm.SC
+                            Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & RandomPhrase(2, V3) & Tm.NewDashLine
                         End If
                     Case Keys.H
-                        Tm.A10 = vbLf & vbLf & Tm.T2 & RandomPhrase(3, V3) & Tm.SC
+                        Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & RandomPhrase(3, V3) & Tm.NewDashLine
                     Case Keys.D0 To Keys.D9 'Voice responde or shows repeat generator
                         ' Ctrl+Shift+digit inserts nothing.
                         If e.Shift Then
@@ -352,14 +352,15 @@ Partial Public Class RTB
                                 V2 = "ن"
                             End If
 
-                            ' The digit is shifted by P2 before the lookup, so with P2 = 10 the 3
-                            ' key reads property Voice13 and labels the speaker 13.
-                            Voice = GetProperty(mdlProperties.Pstr, "Voice" & N + P2)
+                            ' The digit is shifted by VoiceNumberShift before the lookup, so with
+                            ' VoiceNumberShift = 10 the 3 key reads property Voice13 and labels the
+                            ' speaker 13.
+                            Voice = GetProperty(mdlProperties.Pstr, "Voice" & N + VoiceNumberShift)
                             If Voice = "" Then
-                                Tm.A10 = vbLf & Tm.T2 & V2 & N + P2 & ": "
+                                Tm.Insertion = vbLf & Tm.TimeStamp & V2 & N + VoiceNumberShift & ": "
                             Else
                                 Voice = Replace(Voice, "^p", vbLf)
-                                Tm.A10 = vbLf & Tm.T2 & Voice & ": "
+                                Tm.Insertion = vbLf & Tm.TimeStamp & Voice & ": "
                             End If
 
                         ElseIf RepeatToolStripMenuItem.CheckState = CheckState.Checked Then ' repeat generator
@@ -407,20 +408,20 @@ Partial Public Class RTB
             ElseIf e.Shift Then 'Shift enter
                 Select Case e.KeyCode
                     Case Keys.Enter
-                        If ZalsatraToolStripMenuItem.CheckState = CheckState.Unchecked Or Tm.T2 = "" Then
-                            Tm.A10 = Tm.SC
+                        If ZalsatraToolStripMenuItem.CheckState = CheckState.Unchecked Or Tm.TimeStamp = "" Then
+                            Tm.Insertion = Tm.NewDashLine
                         Else
-                            Tm.A10 = vbLf & Tm.T2 & "Rahimi: "
+                            Tm.Insertion = vbLf & Tm.TimeStamp & "Rahimi: "
                         End If
 
                 End Select
             End If
 
-            ' Each branch above only sets A10; the text is inserted and the key suppressed here
+            ' Each branch above only sets Insertion; the text is inserted and the key suppressed here
             ' only when something was built.
-            If Tm.A10 <> "" Then
+            If Tm.Insertion <> "" Then
                 e.SuppressKeyPress = True
-                .SelectedText = Tm.A10
+                .SelectedText = Tm.Insertion
             End If
 
         End With
@@ -682,5 +683,5 @@ Partial Public Class RTB
         End If
     End Sub
 
-    Public P2 As Long
+    Public VoiceNumberShift As Long
 End Class

@@ -185,7 +185,7 @@ Public Class WMP
         AxWindowsMediaPlayer1.Left = 0
         AxWindowsMediaPlayer1.Width = Me.Width
     End Sub
-#Region "teh events"
+#Region "the events"
 
     Private Sub AxWindowsMediaPlayer1_ClickEvent(ByVal sender As System.Object, ByVal e As AxWMPLib._WMPOCXEvents_ClickEvent) Handles AxWindowsMediaPlayer1.ClickEvent
         RaiseEvent Clck()

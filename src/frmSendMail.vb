@@ -1,5 +1,5 @@
 Public Class frmSendMail
-    Public MSM As SendMailInfo
+    Public MailInfo As SendMailInfo
     Public SentToAddresses As String
     Private Sub frmSendMail_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
     End Sub
@@ -18,13 +18,13 @@ Public Class frmSendMail
                 ' Without a file name nothing is saved or sent, and no message is shown.
                 If .rtbFileName <> "" Then
                     .SendMailResult = False
-                    .FF = FileFromFullPath(.rtbFileName)
-                    .FF1 = "D:\" & .FF
-                    .RichTextBox1.SaveFile(.FF1)
-                    MSM = GetMailInfo()
-                    MSM.SendMailFile = .FF1
-                    If MSM.SendMailSubject = "<FileName>" Then
-                        MSM.SendMailSubject = .FF
+                    .MailFileName = FileFromFullPath(.rtbFileName)
+                    .MailFilePath = "D:\" & .MailFileName
+                    .RichTextBox1.SaveFile(.MailFilePath)
+                    MailInfo = GetMailInfo()
+                    MailInfo.SendMailFile = .MailFilePath
+                    If MailInfo.SendMailSubject = "<FileName>" Then
+                        MailInfo.SendMailSubject = .MailFileName
                     End If
                     SentToAddresses = ""
                     ' With no editor checked, nothing is stored or sent.
@@ -36,8 +36,8 @@ Public Class frmSendMail
                             End If
                         Next
                         Pstr = SetProperty(Pstr, "SelectedEditors", SentToAddresses, True)
-                        MSM.SendMailTo = SentToAddresses
-                        Form1.EzPl1.Rtb1.MSM2 = MSM
+                        MailInfo.SendMailTo = SentToAddresses
+                        Form1.EzPl1.Rtb1.MailInfo = MailInfo
                         ' RunWorkerAsync throws if the worker is still busy; the Catch below
                         ' reports it.
                         .BackgroundWorker1.RunWorkerAsync()

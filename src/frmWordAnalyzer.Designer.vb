@@ -37,7 +37,7 @@ Partial Class frmWordAnalyzer
         Me.lblProgress = New System.Windows.Forms.Label
         Me.Folder = New System.Windows.Forms.Label
         Me.tbFolder = New System.Windows.Forms.TextBox
-        Me.btnWordAnalyzerr = New System.Windows.Forms.Button
+        Me.btnWordAnalyzer = New System.Windows.Forms.Button
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.AxWindowsMediaPlayer1 = New AxWMPLib.AxWindowsMediaPlayer
         Me.tbProgress = New System.Windows.Forms.TextBox
@@ -149,15 +149,15 @@ Partial Class frmWordAnalyzer
         Me.tbFolder.Size = New System.Drawing.Size(100, 20)
         Me.tbFolder.TabIndex = 11
         '
-        'btnWordAnalyzerr
+        'btnWordAnalyzer
         '
-        Me.btnWordAnalyzerr.Location = New System.Drawing.Point(300, 360)
-        Me.btnWordAnalyzerr.Margin = New System.Windows.Forms.Padding(2)
-        Me.btnWordAnalyzerr.Name = "btnWordAnalyzerr"
-        Me.btnWordAnalyzerr.Size = New System.Drawing.Size(56, 19)
-        Me.btnWordAnalyzerr.TabIndex = 12
-        Me.btnWordAnalyzerr.Text = "3-Analyze Words"
-        Me.btnWordAnalyzerr.UseVisualStyleBackColor = True
+        Me.btnWordAnalyzer.Location = New System.Drawing.Point(300, 360)
+        Me.btnWordAnalyzer.Margin = New System.Windows.Forms.Padding(2)
+        Me.btnWordAnalyzer.Name = "btnWordAnalyzer"
+        Me.btnWordAnalyzer.Size = New System.Drawing.Size(56, 19)
+        Me.btnWordAnalyzer.TabIndex = 12
+        Me.btnWordAnalyzer.Text = "3-Analyze Words"
+        Me.btnWordAnalyzer.UseVisualStyleBackColor = True
         '
         'Timer1
         '
@@ -190,7 +190,7 @@ Partial Class frmWordAnalyzer
         Me.ClientSize = New System.Drawing.Size(484, 461)
         Me.Controls.Add(Me.tbProgress)
         Me.Controls.Add(Me.AxWindowsMediaPlayer1)
-        Me.Controls.Add(Me.btnWordAnalyzerr)
+        Me.Controls.Add(Me.btnWordAnalyzer)
         Me.Controls.Add(Me.tbFolder)
         Me.Controls.Add(Me.Folder)
         Me.Controls.Add(Me.lblProgress)
@@ -223,7 +223,7 @@ Partial Class frmWordAnalyzer
     Friend WithEvents lblProgress As System.Windows.Forms.Label
     Friend WithEvents Folder As System.Windows.Forms.Label
     Friend WithEvents tbFolder As System.Windows.Forms.TextBox
-    Friend WithEvents btnWordAnalyzerr As System.Windows.Forms.Button
+    Friend WithEvents btnWordAnalyzer As System.Windows.Forms.Button
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents AxWindowsMediaPlayer1 As AxWMPLib.AxWindowsMediaPlayer
     Friend WithEvents tbProgress As System.Windows.Forms.TextBox

@@ -223,7 +223,7 @@ Public Class frmWordAnalyzer
         End Try
     End Sub
 
-    Private Sub btnWordAnalyzerr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWordAnalyzerr.Click
+    Private Sub btnWordAnalyzerr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWordAnalyzer.Click
         Dim FilesNumber As Integer = FileListBox1.Items.Count
         ' A click while the analysis runs does nothing.
         If BackgroundWorker1.IsBusy Then Exit Sub

@@ -248,10 +248,10 @@ Module mdlAVEncoder
     End Function
     Function FileFromFullPath(ByVal ffPath As String) As String
         Dim PathLength As Long
-        Dim PcationOfLastBackSlash As Long
+        Dim PositionOfLastBackSlash As Long
         PathLength = ffPath.Length
-        PcationOfLastBackSlash = Math.Max(InStrRev(ffPath, "\"), InStrRev(ffPath, "/"))
-        FileFromFullPath = Right(ffPath, PathLength - PcationOfLastBackSlash)
+        PositionOfLastBackSlash = Math.Max(InStrRev(ffPath, "\"), InStrRev(ffPath, "/"))
+        FileFromFullPath = Right(ffPath, PathLength - PositionOfLastBackSlash)
     End Function
     Function IsPasswordValid2(ByVal passwordString As String, ByVal RealPassword As String) As Boolean
         Dim Pos As Integer

@@ -106,9 +106,9 @@ Public Class EditorTests
                    App.Editor().WordAnalyzerToolStripMenuItem.PerformClick()
                    Dim w As frmWordAnalyzer = Global.EZTranscribe.My.MyProject.Forms.frmWordAnalyzer
                    w.btnWordCount.PerformClick()
-                   w.btnWordAnalyzerr.PerformClick()
+                   w.btnWordAnalyzer.PerformClick()
                    ' A second click while it runs changes nothing.
-                   w.btnWordAnalyzerr.PerformClick()
+                   w.btnWordAnalyzer.PerformClick()
                    Assert.True(PumpUntil(Function() UI.Messages.Count = 2))
                    w.Close()
                End Sub)
