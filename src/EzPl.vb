@@ -720,7 +720,6 @@ Public Class EzPl
             PlayTheFile = True
             RestoreLastPosition()
         End If
-100:
         On Error Resume Next
         e.SuppressKeyPress = True
     End Sub

@@ -948,7 +948,6 @@ Public Class Form1
             DirListBox1.Path = DriveListBox1.Drive & "\MPEGAV\"
         End If
 
-100:
     End Sub
 
 
@@ -1272,7 +1271,6 @@ Public Class Form1
                             ' Back to the root's list, which the next index counts in.
                             DirListBox1.Path = DriveListBox1.Drive & "\"
 
-30:
                         Next
 
                     End If

@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.IO.File
 Imports System.Text
 Imports System.Text.Encoding
-Imports EZTranscribe.Lists
 Imports AxWMPLib.AxWindowsMediaPlayer
 Imports System.Threading.Thread
 Imports System.Windows.Forms.DialogResult
@@ -471,7 +470,7 @@ Partial Public Class RTB
         End If
 
 
-10:     Dim words As Long = WordCount(ln)
+        Dim words As Long = WordCount(ln)
         ' The whole text is recounted on every selection change.
         Dim totwords As Long = WordCount(str)
         ToolStripStatusLabel1.Text = words & " words in last para. "
@@ -578,7 +577,7 @@ Partial Public Class RTB
         Catch ex As Exception
             MsgBox("Richtextbox1 Keyup:" & ex.Message)
         End Try
-100:    PT2 = RichTextBox1.Text
+        PT2 = RichTextBox1.Text
         RaiseEvent KyUp(sender, e)
     End Sub
 

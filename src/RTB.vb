@@ -292,7 +292,7 @@ Partial Public Class RTB
             MsgBox(e.Message)
         End Try
 
-100:    Return Rs
+        Return Rs
 
     End Function
     Sub HandleInsertFunctions(e As KeyEventArgs)

@@ -263,7 +263,6 @@ Module mdlSpellCheck
                     Return b
                 End If
             End If
-10:
             ' WordWithNextWord falls back to Word alone, so callers can use it either way.
             b.hasNextWord = False
             b.NextWord = ""
@@ -336,7 +335,6 @@ Module mdlSpellCheck
                     Return b
                 End If
             End If
-10:
 
             b.HasPrevWord = False
             b.PreviousWord = ""
@@ -619,7 +617,7 @@ Module mdlSpellCheck
                     End If
                 End If
 
-10:         Next
+            Next
             If d > 0 Then b.HasSuggestion = True
             Return b
         Catch ex As Exception
