@@ -230,10 +230,10 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
 
         UpdatingSeekBar = False
 
-        ' Only positions past 10 seconds are recorded in Prev1. Earlier positions leave the last
+        ' Only positions past 10 seconds are recorded in LastPosition. Earlier positions leave the last
         ' recorded value in place.
         If Pos > 10 Then
-            Form1.EzPl1.Prev1 = Pos
+            Form1.EzPl1.LastPosition = Pos
 
         End If
 
@@ -282,7 +282,7 @@ Normal:     If MediaType = ExtType.wmpAudio Or MediaType = ExtType.wmpVideo Then
 
         Select Case NewState
             Case WMP.PlyState.Stopped, WMP.PlyState.Paused
-                ' Stopping the timer freezes the bar, the elapsed label and Prev1 until playback
+                ' Stopping the timer freezes the bar, the elapsed label and LastPosition until playback
                 ' resumes.
                 Timer1.Enabled = False
             Case WMP.PlyState.Playing

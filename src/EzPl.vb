@@ -1,6 +1,6 @@
 Public Class EzPl
     Inherits System.Windows.Forms.UserControl
-    Private LastPos2 As Long
+    Private PositionBeforeMove As Long
     Private intInterval As Integer
     Private IdleTicks As Integer
     Private MouseMoves As Integer
@@ -128,24 +128,24 @@ Public Class EzPl
         If EzP1.IsDurationValid Then
             Dim step2 As Single
             step2 = Panel1.pStep
-            LastPos2 = EzP1.CurPos
+            PositionBeforeMove = EzP1.CurPos
 
             Select Case KeyCode
                 Case Keys.Left
                     ' Clamps at 0 going back and at Duration going forward. Example: step 2 from 1
                     ' gives 0.
-                    If LastPos2 <= step2 Then
+                    If PositionBeforeMove <= step2 Then
                         EzP1.CurPos = 0
                     Else
-                        EzP1.CurPos = LastPos2 - step2
+                        EzP1.CurPos = PositionBeforeMove - step2
                     End If
                 Case Keys.Right
                     Dim TotLen As Integer
                     TotLen = EzP1.Duration
-                    If step2 >= TotLen - LastPos2 Then
+                    If step2 >= TotLen - PositionBeforeMove Then
                         EzP1.CurPos = TotLen
                     Else
-                        EzP1.CurPos = LastPos2 + step2
+                        EzP1.CurPos = PositionBeforeMove + step2
                     End If
             End Select
         End If
@@ -671,29 +671,29 @@ Public Class EzPl
     Private Sub PictureBox4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox4.Click
         Rtb1.AboutEZTranscribeToolStripMenuItem.PerformClick()
     End Sub
-    Public Prev1 As Long
-    Public PrevFile1 As String
+    Public LastPosition As Long
+    Public LastFile As String
     Public LastPositionRestored As Boolean
     Public Sub RestoreLastPosition()
         If EzP1.Source = "" Then
             ' With no source loaded, the file selected in the list is opened first.
-            PrevFile1 = Form1.FileListBox1.FileName
-            EzP1.Source = PrevFile1
+            LastFile = Form1.FileListBox1.FileName
+            EzP1.Source = LastFile
         End If
         EzP1.Play()
-        If Prev1 = 0 Then
+        If LastPosition = 0 Then
             Dim PrevM, PrevA
             PrevM = Val(GetProperty(Pstr, "rtbLastManuSavedPos"))
             PrevA = Val(GetProperty(Pstr, "rtbLastAutoSavedPos"))
-            ' The later of the manually and the automatically saved positions is used. Prev1 is
+            ' The later of the manually and the automatically saved positions is used. LastPosition is
             ' read from the properties only while it is 0.
-            Prev1 = Math.Max(PrevM, PrevA)
+            LastPosition = Math.Max(PrevM, PrevA)
         End If
         ' Backs off 10 seconds so the resumed audio has some lead-in, e.g. 125 becomes 115.
         ' Positions of 10 or less are left as they are. BackOff keeps what was taken off.
         BackOff = 0
-        If Prev1 > 10 Then
-            Prev1 = Prev1 - 10
+        If LastPosition > 10 Then
+            LastPosition = LastPosition - 10
             BackOff = 10
         End If
         tmrRestorePos.Enabled = True
@@ -820,26 +820,26 @@ Public Class EzPl
 #End Region
 
     ''' <summary>
-    ''' Runs every 500 ms and seeks again until the player position reaches Prev1, so a seek that
+    ''' Runs every 500 ms and seeks again until the player position reaches LastPosition, so a seek that
     ''' does not hold on the first tick is retried.
     ''' </summary>
     Private Sub tmrRestorePos_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrRestorePos.Tick
-        If EzP1.CurPos < Prev1 Then
-            EzP1.CurPos = Prev1
+        If EzP1.CurPos < LastPosition Then
+            EzP1.CurPos = LastPosition
             ' The colon after Else keeps PlayTheFile = False inside the Else branch, so the flag
             ' is cleared only when playback continues. Without it, the restored file is paused at
-            ' Prev1. With it, the seconds taken off in RestoreLastPosition are added back and
-            ' playback goes on. Example: saved 125, Prev1 115, seek to 115, then to 125 while
+            ' LastPosition. With it, the seconds taken off in RestoreLastPosition are added back and
+            ' playback goes on. Example: saved 125, LastPosition 115, seek to 115, then to 125 while
             ' playing.
             If Not PlayTheFile Then EzP1.Pause() Else EzP1.CurPos += BackOff : PlayTheFile = False
         Else
-            ' The seek has held once CurPos reaches Prev1, so the timer stops. The current
+            ' The seek has held once CurPos reaches LastPosition, so the timer stops. The current
             ' position and file are recorded so the next restore uses them instead of the saved
             ' properties.
             tmrRestorePos.Enabled = False
             LastPositionRestored = True
-            Prev1 = EzP1.Wmp1.AxWindowsMediaPlayer1.Ctlcontrols.currentPosition
-            PrevFile1 = EzP1.Source
+            LastPosition = EzP1.Wmp1.AxWindowsMediaPlayer1.Ctlcontrols.currentPosition
+            LastFile = EzP1.Source
         End If
     End Sub
 End Class

@@ -12,9 +12,9 @@ Public Class Form1
 
     Public P2 As Integer 'Parent Directory Level
     ''' <summary>
-    ''' P is a copy of Pstr taken at each restore step.
+    ''' PropertiesCopy is a copy of Pstr taken at each restore step.
     ''' </summary>
-    Public P As String 'Holds the properties string
+    Public PropertiesCopy As String 'Holds the properties string
     Public PropertiesSaved As Boolean
     ''' <summary>
     ''' FormActivatedOnce stays False until the file list first gets focus. This keeps folder
@@ -97,8 +97,8 @@ Public Class Form1
         ' than the manual one, or when it is the only valid date. If neither value parses as a
         ' date, nothing is restored.
         Dim GetProp(2)
-        GetProp(1) = GetProperty(P, "rtbLastManuSaved")
-        GetProp(2) = GetProperty(P, "rtbLastAutoSaved")
+        GetProp(1) = GetProperty(PropertiesCopy, "rtbLastManuSaved")
+        GetProp(2) = GetProperty(PropertiesCopy, "rtbLastAutoSaved")
         If IsDate(GetProp(1)) Then
             CaseSelect = 1
             If IsDate(GetProp(2)) Then
@@ -112,9 +112,9 @@ Public Class Form1
             Exit Sub
         End If
 
-        Dim rtbLastFile = GetProperty(P, "rtbLastFile")
-        Dim rtbLastTMPFile As String = GetProperty(P, "rtbLastTMPFile")
-        Dim rtbLastFilePos = GetProperty(P, "rtbLastManuSavedPos")
+        Dim rtbLastFile = GetProperty(PropertiesCopy, "rtbLastFile")
+        Dim rtbLastTMPFile As String = GetProperty(PropertiesCopy, "rtbLastTMPFile")
+        Dim rtbLastFilePos = GetProperty(PropertiesCopy, "rtbLastManuSavedPos")
         ' The loop lets case 2 fall back to case 1 by changing CaseSelect and going round again.
         ' Case 1 always exits, so the loop runs at most twice.
         Do While True
@@ -142,8 +142,8 @@ Public Class Form1
                         If Answer = MsgBoxResult.No Then
                             CaseSelect = 1
                         Else
-                            rtbLastFile = GetProperty(P, "rtbLastTMPFile")
-                            rtbLastFilePos = GetProperty(P, "rtbLastAutoSavedPos")
+                            rtbLastFile = GetProperty(PropertiesCopy, "rtbLastTMPFile")
+                            rtbLastFilePos = GetProperty(PropertiesCopy, "rtbLastAutoSavedPos")
                             EzPl1.EzP1.CurPos = rtbLastFilePos
                             EzPl1.Rtb1.OpenFile(rtbLastFile)
                             ' A suggested save name is made from the temp name by removing "$_"
@@ -351,13 +351,13 @@ Public Class Form1
 
         Try
             ' Opening the file that is already loaded toggles play and pause. It also records the
-            ' current position and source in Prev1 and PrevFile1, unless the last position still
+            ' current position and source in LastPosition and LastFile, unless the last position still
             ' has to be restored.
             If EzPl1.EzP1.Source = FilePath Then
                 If EzPl1.LastPositionRestored = True Then
                     EzPl1.PlayPause()
-                    EzPl1.Prev1 = EzPl1.EzP1.Wmp1.AxWindowsMediaPlayer1.Ctlcontrols.currentPosition
-                    EzPl1.PrevFile1 = EzPl1.EzP1.Source
+                    EzPl1.LastPosition = EzPl1.EzP1.Wmp1.AxWindowsMediaPlayer1.Ctlcontrols.currentPosition
+                    EzPl1.LastFile = EzPl1.EzP1.Source
                 Else
                     EzPl1.RestoreLastPosition()
                 End If
@@ -365,9 +365,9 @@ Public Class Form1
             End If
 
             EzPl1.EzP1.Wmp1.AxWindowsMediaPlayer1.Ctlcontrols.currentPosition = 0
-            EzPl1.Prev1 = 0
+            EzPl1.LastPosition = 0
             EzPl1.EzP1.Source = FilePath
-            EzPl1.Prev1 = 0
+            EzPl1.LastPosition = 0
             ' The index is saved so RestoreLastPath can reselect this file on the next start.
             Pstr = SetProperty(Pstr, "LastFileIndex", FileListBox1.SelectedIndex, False)
 
@@ -711,7 +711,7 @@ Public Class Form1
     ''' if the file is playing, the Sub pauses the file before restoring the last file.</param>
     ''' <remarks></remarks>
     Public Sub RestoreLastProperties(ByVal rlDelay As Integer)
-        P = Pstr
+        PropertiesCopy = Pstr
         Try
             ' Steps run one per tmrFirstActivate tick, with rlDelay rising by one each tick. Steps
             ' 1 and 3 are idle ticks. Step 2 restores all settings. Step 4 opens the selected
@@ -724,13 +724,13 @@ Public Class Form1
                 Case 1
 
                 Case 2
-                    RestoreLastPath(P)
-                    RestoreEditorHeight(P)
-                    RestoreNumericSettings(P)
-                    RestoreEditorOptions(P)
-                    RestoreDefaultLanguage(P)
-                    RestoreStudyMode(P)
-                    RestoreVolumeAndBackColor(P)
+                    RestoreLastPath(PropertiesCopy)
+                    RestoreEditorHeight(PropertiesCopy)
+                    RestoreNumericSettings(PropertiesCopy)
+                    RestoreEditorOptions(PropertiesCopy)
+                    RestoreDefaultLanguage(PropertiesCopy)
+                    RestoreStudyMode(PropertiesCopy)
+                    RestoreVolumeAndBackColor(PropertiesCopy)
                 Case 3
 
                 Case 4

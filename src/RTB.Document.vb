@@ -537,14 +537,14 @@ Partial Public Class RTB
             PrevLan = CurrentLan
         End If
         Try
-            ' PT2 is the text as it stood at the end of the previous KeyUp. For example, 500
+            ' TextAtLastKeyUp is the text as it stood at the end of the previous KeyUp. For example, 500
             ' characters shrinking to 399 prompts, but shrinking to 400 does not. Answering No
-            ' restores PT2.
-            If PreventDeletingBigText And Len(RichTextBox1.Text) < Len(PT2) - 100 Then
+            ' restores TextAtLastKeyUp.
+            If PreventDeletingBigText And Len(RichTextBox1.Text) < Len(TextAtLastKeyUp) - 100 Then
                 Dim res As MsgBoxResult
                 res = MsgBox("Are you sure you want to delete this big part?", MsgBoxStyle.YesNo)
                 If res = MsgBoxResult.No Then
-                    RichTextBox1.Text = PT2
+                    RichTextBox1.Text = TextAtLastKeyUp
                     Refresh2()
                     Exit Try
                 End If
@@ -553,7 +553,7 @@ Partial Public Class RTB
             ' the text grew since the last key.
             If RichTextBox1.TextLength = 0 Or RichTextBox1.SelectionStart < 4 Then Exit Try
 
-            If RichTextBox1.Text.Length > PT2.Length Then
+            If RichTextBox1.Text.Length > TextAtLastKeyUp.Length Then
                 ' SelectionStart is 0-based and Mid is 1-based, so this reads the character before
                 ' the one just typed, such as the last letter of a word when a space was typed.
                 Dim charnum As Integer = RichTextBox1.SelectionStart - 1
@@ -577,7 +577,7 @@ Partial Public Class RTB
         Catch ex As Exception
             MsgBox("Richtextbox1 Keyup:" & ex.Message)
         End Try
-        PT2 = RichTextBox1.Text
+        TextAtLastKeyUp = RichTextBox1.Text
         RaiseEvent KyUp(sender, e)
     End Sub
 

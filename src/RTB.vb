@@ -21,7 +21,7 @@ Partial Public Class RTB
     ''' <summary>
     ''' The text as it stood at the end of the last KeyUp.
     ''' </summary>
-    Private PT2 As String = ""
+    Private TextAtLastKeyUp As String = ""
     Private CurrentLan As String = ""
     Private PrevLan As String = ""
     ''' <summary>

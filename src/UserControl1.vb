@@ -28,14 +28,14 @@ Public Class UserControl1
             RaiseEvent ValWillChange(Val(Label3.Text))
             Label3.Text = value
             'Determine control Location
-            Dim BOF As Object = PictureBox1.Width
-            Dim EOF As Object = PictureBox3.Left - BOF
+            Dim TrackStart As Object = PictureBox1.Width
+            Dim TrackWidth As Object = PictureBox3.Left - TrackStart
             Dim MinV As Object = Val(Label1.Text)
             Dim MaxV As Object = Val(Label2.Text)
-            Dim Press As Object = MaxV - MinV
+            Dim Range As Object = MaxV - MinV
             ' The cursor width is the track width scaled by the value's share of the range: track
             ' 339 - 27 = 312, range 0 to 100 and value 50 give 156.
-            PictureBox2.Width = (EOF * (value - MinV)) / Press
+            PictureBox2.Width = (TrackWidth * (value - MinV)) / Range
             RaiseEvent ValChanged(value)
         End Set
     End Property
@@ -142,14 +142,14 @@ Public Class UserControl1
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         'When the mouse button is clicked, recalculate the cursor position, this is designed to allow for manual selecting of the cursor position
         If e.Button = MouseButtons.Left Then
-            Dim BOF As Object = PictureBox2.Left
-            Dim EOF As Object = PictureBox3.Left - BOF
+            Dim TrackStart As Object = PictureBox2.Left
+            Dim TrackWidth As Object = PictureBox3.Left - TrackStart
             Dim MinV As Double = Val(Label1.Text)
             Dim MaxV As Double = Val(Label2.Text)
-            Dim Press As Object = MaxV - MinV
+            Dim Range As Object = MaxV - MinV
             ' e.X is measured from the cursor's own left edge, which is where the track starts: x
             ' 78 on a 312 track with range 0 to 100 gives 25.
-            Me.CurrentValue = MinV + (Press * e.X) / EOF
+            Me.CurrentValue = MinV + (Range * e.X) / TrackWidth
 
         End If
 
@@ -158,14 +158,14 @@ Public Class UserControl1
     Private Sub UserControl1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         'When the mouse button is clicked, recalculate the cursor position, this is designed to allow for manual selecting of the cursor position
         If e.Button = MouseButtons.Left Then
-            Dim BOF As Object = PictureBox2.Left
-            Dim EOF As Object = PictureBox3.Left - BOF
+            Dim TrackStart As Object = PictureBox2.Left
+            Dim TrackWidth As Object = PictureBox3.Left - TrackStart
             Dim MinV As Double = Val(Label1.Text)
             Dim MaxV As Double = Val(Label2.Text)
-            Dim Press As Object = MaxV - MinV
+            Dim Range As Object = MaxV - MinV
             ' Removes the start button width to get the track offset: x 183 gives (183 - 27) * 100
             ' / 312 = 50 on a range of 0 to 100.
-            Me.CurrentValue = MinV + (Press * (e.X - PictureBox1.Width)) / EOF
+            Me.CurrentValue = MinV + (Range * (e.X - PictureBox1.Width)) / TrackWidth
 
         End If
     End Sub

@@ -11,7 +11,7 @@ Public Class frmWordAnalyzer
     ''' The arrays are parallel, one entry per listed file in list order. NewWords is incremented by
     ''' RemoveDuplicates.
     ''' </summary>
-    Structure WC
+    Structure FileWords
         Dim FilePathAndName() As String
         Dim FileString() As String
         Dim FileStringWithoutNF() As String
@@ -19,9 +19,9 @@ Public Class frmWordAnalyzer
         Dim TotalWords As Long
         Dim NewWords As Long
     End Structure
-    Dim WordsArray As WC
+    Dim WordsArray As FileWords
     Public FolderPath As String
-    Public FI As Integer
+    Public FileIndex As Integer
     Public FinalString As String
 #End Region
 
@@ -265,9 +265,9 @@ Public Class frmWordAnalyzer
         Dim temp As String
         Try
             WordsArray.NewWords = 0
-            ' FI is a form field so Timer1_Tick can read which file is being processed.
-            For FI = 0 To WordsArray.FileString.Length - 1
-                Dim i As Integer = FI
+            ' FileIndex is a form field so Timer1_Tick can read which file is being processed.
+            For FileIndex = 0 To WordsArray.FileString.Length - 1
+                Dim i As Integer = FileIndex
                 If WordsArray.FileString(i) <> "" Then
                     ' temp holds every word already written, so a word is listed only for the
                     ' first file that has it.
@@ -316,10 +316,10 @@ Public Class frmWordAnalyzer
         Dim i, j As Integer
         Try
             lblWords.Text = WordsArray.NewWords & " words extracted from " & WordsArray.TotalWords
-            i = FI
+            i = FileIndex
             If i > 0 Then i -= 1
-            ' FI points at the file still in progress. Example: FI = 5 of 20 files gives 4 / 20 *
-            ' 100 = 20%.
+            ' FileIndex points at the file still in progress. Example: FileIndex = 5 of 20 files
+            ' gives 4 / 20 * 100 = 20%.
             j = i / FileListBox1.Items.Count * 100
             lblProgress.Text = j & "%"
             ProgressBar1.Value = j
