@@ -298,7 +298,7 @@ Partial Public Class RTB
     Sub HandleInsertFunctions(e As KeyEventArgs)
 
         Dim V1, V2 As String
-        Dim V3 As Boolean
+        Dim IsFarsi As Boolean
         Dim Tm As rtbTiming = GetTiming()
 
         With RichTextBox1
@@ -306,9 +306,9 @@ Partial Public Class RTB
             Dim X, Y, Z As Integer
             Dim S As String
             Dim N As Integer
-            V3 = rtbIsLang2()
+            IsFarsi = rtbIsLang2()
             If e.Control Then 'All ctrl primary insertions
-                V1 = GetMWord(V3)
+                V1 = GetMWord(IsFarsi)
                 Select Case e.KeyCode
 
                     Case Keys.M
@@ -330,15 +330,15 @@ Partial Public Class RTB
                         End If
 
                     Case Keys.D 'D
-                        Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & RandomPhrase(1, V3) & Tm.NewDashLine
+                        Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & RandomPhrase(1, IsFarsi) & Tm.NewDashLine
                     Case Keys.W 'W
                         If e.Shift Then 'word count
                             Tm.Insertion = "Words: " & WordCount(RichTextBox1.Text)
                         Else
-                            Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & RandomPhrase(2, V3) & Tm.NewDashLine
+                            Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & RandomPhrase(2, IsFarsi) & Tm.NewDashLine
                         End If
                     Case Keys.H
-                        Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & RandomPhrase(3, V3) & Tm.NewDashLine
+                        Tm.Insertion = vbLf & vbLf & Tm.TimeStamp & RandomPhrase(3, IsFarsi) & Tm.NewDashLine
                     Case Keys.D0 To Keys.D9 'Voice responde or shows repeat generator
                         ' Ctrl+Shift+digit inserts nothing.
                         If e.Shift Then
@@ -348,7 +348,7 @@ Partial Public Class RTB
                         N = e.KeyCode - Keys.D0
                         If ZalsatraToolStripMenuItem.CheckState = CheckState.Checked Then 'show voice
                             V2 = "Voice"
-                            If V3 Then
+                            If IsFarsi Then
                                 V2 = "ن"
                             End If
 
@@ -396,7 +396,7 @@ Partial Public Class RTB
                             If e.KeyCode = Keys.D1 Then
                                 V1 = " respondent)"
                             End If
-                            If V3 Then
+                            If IsFarsi Then
                                 V1 = " نفر)"
                             End If
                             Me.RichTextBox1.SelectedText = "(" & N & V1
@@ -537,33 +537,33 @@ Partial Public Class RTB
 
     Sub FarsiSpellCheck()
 
-        Dim Y, a As Long
-        Dim RT, C0, Z2, Z5, F2, F3, F4 As String
-        Dim Z3 As Object
+        Dim MarkPos, CaretPos As Long
+        Dim AllText, TypedChar, PrevChar, Word, FindEntry, DictionaryEntry, JoinedEntry As String
+        Dim Digit As Object
 
         Try
-            a = RichTextBox1.SelectionStart
-            RT = RichTextBox1.Text
-            ' Mid is 1-based, so position a is the character just before the caret, the one just
-            ' typed. A check only runs when that character is a punctuation mark.
-            C0 = Mid(RT, a, 1)
-            If InStr(Punctuations, C0) > 0 And a > 2 Then
+            CaretPos = RichTextBox1.SelectionStart
+            AllText = RichTextBox1.Text
+            ' Mid is 1-based, so position CaretPos is the character just before the caret, the one
+            ' just typed. A check only runs when that character is a punctuation mark.
+            TypedChar = Mid(AllText, CaretPos, 1)
+            If InStr(Punctuations, TypedChar) > 0 And CaretPos > 2 Then
 
 
                 ' Walks back to the previous punctuation mark and checks the word between the two.
                 ' With no earlier mark, nothing is checked.
-                For i = a - 1 To 1 Step -1
-                    Z2 = Mid(RT, i, 1)
+                For i = CaretPos - 1 To 1 Step -1
+                    PrevChar = Mid(AllText, i, 1)
 
-                    If InStr(Punctuations, Z2) > 0 Then
+                    If InStr(Punctuations, PrevChar) > 0 Then
 
-                        Y = i
-                        If a - Y <= 1 Then Exit Sub
-                        Z5 = Mid(RT, Y + 1, a - Y - 1)
+                        MarkPos = i
+                        If CaretPos - MarkPos <= 1 Then Exit Sub
+                        Word = Mid(AllText, MarkPos + 1, CaretPos - MarkPos - 1)
 
                         ' A word containing any digit is never checked.
-                        For Z3 = 0 To 9
-                            If InStr(Z5, Z3) > 0 Then
+                        For Digit = 0 To 9
+                            If InStr(Word, Digit) > 0 Then
 
                                 Exit Sub
                             End If
@@ -571,31 +571,31 @@ Partial Public Class RTB
 
                         ' Short vowel marks are stripped so a word with diacritics matches its
                         ' bare form in the word lists.
-                        Z5 = Replace(Z5, "َ", "")
-                        Z5 = Replace(Z5, "ُ", "")
-                        Z5 = Replace(Z5, "ِ", "")
-                        Z5 = Replace(Z5, "ّ", "")
-                        Z5 = Replace(Z5, "ً", "")
-                        Z5 = Replace(Z5, "ٌ", "")
-                        Z5 = Replace(Z5, "ٍ", "")
+                        Word = Replace(Word, "َ", "")
+                        Word = Replace(Word, "ُ", "")
+                        Word = Replace(Word, "ِ", "")
+                        Word = Replace(Word, "ّ", "")
+                        Word = Replace(Word, "ً", "")
+                        Word = Replace(Word, "ٌ", "")
+                        Word = Replace(Word, "ٍ", "")
 
                         ' List entries are stored as line feed, word, then tab or carriage return,
                         ' so these patterns match whole entries and not parts of longer words.
-                        F2 = vbLf & Z5 & vbTab
-                        F3 = vbLf & Z5 & vbCr
+                        FindEntry = vbLf & Word & vbTab
+                        DictionaryEntry = vbLf & Word & vbCr
                         ' Also accepts a word found as the part after a zero-width non-joiner in a
                         ' dictionary entry.
-                        F4 = ChrW(&H200C) & Z5 & vbCr
+                        JoinedEntry = ChrW(&H200C) & Word & vbCr
 
-                        If IsNumeric(Z5) Then
+                        If IsNumeric(Word) Then
 
-                        ElseIf InStr(RequiredSpellFiles.Lang2FindString, F2) > 0 Then
-                        ElseIf InStr(RequiredSpellFiles.strLang2Dictionaries, F3) > 0 Then
-                        ElseIf InStr(RequiredSpellFiles.strLang2Dictionaries, F4) > 0 Then 'ZWNJ
+                        ElseIf InStr(RequiredSpellFiles.Lang2FindString, FindEntry) > 0 Then
+                        ElseIf InStr(RequiredSpellFiles.strLang2Dictionaries, DictionaryEntry) > 0 Then
+                        ElseIf InStr(RequiredSpellFiles.strLang2Dictionaries, JoinedEntry) > 0 Then 'ZWNJ
 
                         Else
                             Try
-                                LastMistake = Z5
+                                LastMistake = Word
                                 ' RunWorkerAsync throws while the worker is still busy, and the
                                 ' catch then skips this word's report.
                                 BackgroundWorker2.RunWorkerAsync()
@@ -618,45 +618,45 @@ Partial Public Class RTB
 
     Sub EnglishSpellCheck()
 
-        Dim Y, a As Long
-        Dim RT, C0, Z2, Z5, F2, F3 As String
-        Dim Z3 As Object
+        Dim MarkPos, CaretPos As Long
+        Dim AllText, TypedChar, PrevChar, Word, FindEntry, DictionaryEntry As String
+        Dim Digit As Object
 
         Try
-            a = RichTextBox1.SelectionStart
-            RT = RichTextBox1.Text
-            C0 = Mid(RT, a, 1)
-            If InStr(Punctuations, C0) > 0 And a > 2 Then
+            CaretPos = RichTextBox1.SelectionStart
+            AllText = RichTextBox1.Text
+            TypedChar = Mid(AllText, CaretPos, 1)
+            If InStr(Punctuations, TypedChar) > 0 And CaretPos > 2 Then
 
 
-                For i = a - 1 To 1 Step -1
-                    Z2 = Mid(RT, i, 1)
+                For i = CaretPos - 1 To 1 Step -1
+                    PrevChar = Mid(AllText, i, 1)
 
-                    If InStr(Punctuations, Z2) > 0 Then
+                    If InStr(Punctuations, PrevChar) > 0 Then
 
-                        Y = i
-                        If a - Y <= 1 Then Exit Sub
-                        Z5 = Mid(RT, Y + 1, a - Y - 1)
+                        MarkPos = i
+                        If CaretPos - MarkPos <= 1 Then Exit Sub
+                        Word = Mid(AllText, MarkPos + 1, CaretPos - MarkPos - 1)
                         ' Only the word is lowercased, so English list entries must be lower-case
                         ' to match.
-                        Z5 = Z5.ToLower
+                        Word = Word.ToLower
 
-                        For Z3 = 0 To 9
-                            If InStr(Z5, Z3) > 0 Then
+                        For Digit = 0 To 9
+                            If InStr(Word, Digit) > 0 Then
                                 Exit Sub
                             End If
                         Next
 
-                        F2 = vbLf & Z5 & vbTab
-                        F3 = vbLf & Z5 & vbCr
+                        FindEntry = vbLf & Word & vbTab
+                        DictionaryEntry = vbLf & Word & vbCr
 
-                        If IsNumeric(Z5) Then
-                        ElseIf InStr(RequiredSpellFiles.Lang1FindString, F2) > 0 Then
-                        ElseIf InStr(RequiredSpellFiles.strLang1Dictionaries, F3) > 0 Then
+                        If IsNumeric(Word) Then
+                        ElseIf InStr(RequiredSpellFiles.Lang1FindString, FindEntry) > 0 Then
+                        ElseIf InStr(RequiredSpellFiles.strLang1Dictionaries, DictionaryEntry) > 0 Then
 
                         Else
                             Try
-                                LastMistake = Z5
+                                LastMistake = Word
                                 BackgroundWorker2.RunWorkerAsync()
                             Catch ex As Exception
 
