@@ -126,26 +126,26 @@ Public Class EzPl
     '---------------------------------------------------------------------------------------------------------------------
     Public Sub mMoveTo(ByVal KeyCode As Single)
         If EzP1.IsDurationValid Then
-            Dim step2 As Single
-            step2 = Panel1.pStep
+            Dim StepSize As Single
+            StepSize = Panel1.pStep
             PositionBeforeMove = EzP1.CurPos
 
             Select Case KeyCode
                 Case Keys.Left
                     ' Clamps at 0 going back and at Duration going forward. Example: step 2 from 1
                     ' gives 0.
-                    If PositionBeforeMove <= step2 Then
+                    If PositionBeforeMove <= StepSize Then
                         EzP1.CurPos = 0
                     Else
-                        EzP1.CurPos = PositionBeforeMove - step2
+                        EzP1.CurPos = PositionBeforeMove - StepSize
                     End If
                 Case Keys.Right
                     Dim TotLen As Integer
                     TotLen = EzP1.Duration
-                    If step2 >= TotLen - PositionBeforeMove Then
+                    If StepSize >= TotLen - PositionBeforeMove Then
                         EzP1.CurPos = TotLen
                     Else
-                        EzP1.CurPos = PositionBeforeMove + step2
+                        EzP1.CurPos = PositionBeforeMove + StepSize
                     End If
             End Select
         End If

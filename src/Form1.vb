@@ -78,9 +78,9 @@ Public Class Form1
         Get
             ' Removing "\\" covers a root folder such as "D:\", where Path already ends in a
             ' backslash. "D:\\a.mp3" becomes "D:\a.mp3".
-            Dim TempString2 = FileListBox1.Path & "\" & FileListBox1.FileName
-            TempString2 = Replace(TempString2, "\\", "\")
-            Return TempString2
+            Dim FullPath = FileListBox1.Path & "\" & FileListBox1.FileName
+            FullPath = Replace(FullPath, "\\", "\")
+            Return FullPath
         End Get
     End Property
 
@@ -417,19 +417,19 @@ Public Class Form1
         EzPl1.Width = Me.Width - FileListBox1.Width
         EzPl1.Height = Me.Height
 
-        Dim ext2 = Trim(GetProperty(Pstr, "SupportedExtensions"))
+        Dim Extensions = Trim(GetProperty(Pstr, "SupportedExtensions"))
 
         ' The stored pattern is used only when it is longer than 3 characters. Doubled ";;" are
         ' collapsed and a trailing ";" is dropped, so "*.mp3;;*.wav;" becomes "*.mp3;*.wav".
         ' Otherwise the designer pattern stays, and the list below is used only if the stored one
         ' is rejected.
-        If ext2.Length > 3 Then
+        If Extensions.Length > 3 Then
             Try
-                ext2 = Replace(ext2, ";;", ";")
-                If Microsoft.VisualBasic.Right(ext2, 1) = ";" Then
-                    ext2 = Microsoft.VisualBasic.Left(ext2, ext2.Length - 1)
+                Extensions = Replace(Extensions, ";;", ";")
+                If Microsoft.VisualBasic.Right(Extensions, 1) = ";" Then
+                    Extensions = Microsoft.VisualBasic.Left(Extensions, Extensions.Length - 1)
                 End If
-                FileListBox1.Pattern = ext2
+                FileListBox1.Pattern = Extensions
             Catch ex As Exception
                 MsgBox(ex.Message)
                 FileListBox1.Pattern = _
@@ -481,13 +481,13 @@ Public Class Form1
     ''' <remarks></remarks>
     Public Sub RestoreLastPath(ByVal P As String)
         Try
-            Dim LastPath2 As String = GetProperty(P, "LastPath")
+            Dim LastPath As String = GetProperty(P, "LastPath")
             ' Nothing is restored if the saved folder no longer exists. The drive is set before
             ' the path, as in ChangePath.
-            If Not System.IO.Directory.Exists(LastPath2) Then Exit Sub
-            Dim LastDrive2 = GetProperty(P, "LastDrive")
-            DriveListBox1.Drive = LastDrive2
-            DirListBox1.Path = LastPath2
+            If Not System.IO.Directory.Exists(LastPath) Then Exit Sub
+            Dim LastDrive = GetProperty(P, "LastDrive")
+            DriveListBox1.Drive = LastDrive
+            DirListBox1.Path = LastPath
 
             Dim LastFileIndex = GetProperty(P, "LastFileIndex")
 
@@ -1246,7 +1246,7 @@ Public Class Form1
 
                     If DirListBox1.DirListCount > 0 Then
                         Dim FileExtension
-                        Dim FileTypeObt As EzP.ExtType
+                        Dim FileType As EzP.ExtType
 
                         For j = 1 To DirListBox1.DirListCount
                             DirListBox1.SelectedIndex = j
@@ -1255,8 +1255,8 @@ Public Class Form1
                             If FileListBox1.Items.Count > 0 Then
 
                                 FileExtension = EzPl1.EzP1.Extension(FileListBox1.FileName)
-                                FileTypeObt = EzPl1.EzP1.TypeOfExt(FileExtension)
-                                If FileTypeObt = EzP.ExtType.wmpAudio Then
+                                FileType = EzPl1.EzP1.TypeOfExt(FileExtension)
+                                If FileType = EzP.ExtType.wmpAudio Then
 
                                     OpenFile()
 

@@ -49,24 +49,24 @@ Partial Public Class RTB
             End If
 
             ' This is the default hourly price, used when no valid stored value exists.
-            Dim Price2 As Object = 80000
-            Dim S5 As Object = GetProperty(Pstr, "HourPrice")
+            Dim HourPrice As Object = 80000
+            Dim StoredPrice As Object = GetProperty(Pstr, "HourPrice")
 
-            If S5 <> "" Then
+            If StoredPrice <> "" Then
                 ' A stored value is only accepted if it is numeric and shorter than 8 characters.
                 ' At most 7 digits always fits in an Integer, so CInt cannot overflow.
-                If S5.ToString.Length < 8 Then
-                    If IsNumeric(S5) Then
-                        Price2 = CInt(S5)
+                If StoredPrice.ToString.Length < 8 Then
+                    If IsNumeric(StoredPrice) Then
+                        HourPrice = CInt(StoredPrice)
                     End If
                 End If
             End If
             ' Cancel or empty input keeps the stored price. Val turns non-numeric input into 0, and
             ' Int drops any fraction, so 12.7 is stored as 12.
-            Dim Answer As String = InputBox("Please Enter hourly Price", "Price", CStr(Price2))
+            Dim Answer As String = InputBox("Please Enter hourly Price", "Price", CStr(HourPrice))
             If Answer <> "" Then
-                Price2 = Int(Val(Answer))
-                Pstr = SetProperty(Pstr, "HourPrice", Price2, True)
+                HourPrice = Int(Val(Answer))
+                Pstr = SetProperty(Pstr, "HourPrice", HourPrice, True)
             End If
             Refresh2()
         Catch ex As Exception
