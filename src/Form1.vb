@@ -8,7 +8,7 @@ Public Class Form1
 
     Private FormLoaded As Boolean
     Private LastIndex As Integer
-    Private FormLoads As Integer
+    Private RestoreStep As Integer
 
     Public P2 As Integer 'Parent Directory Level
     ''' <summary>
@@ -469,8 +469,8 @@ Public Class Form1
             If SelIndex >= 0 And SelIndex < FileListBox1.Items.Count Then
                 FileListBox1.SelectedIndex = SelIndex
             End If
-            ' Resetting FormLoads restarts the tmrFirstActivate restore steps.
-            FormLoads = 0
+            ' Resetting RestoreStep restarts the tmrFirstActivate restore steps.
+            RestoreStep = 0
         End If
     End Sub
 
@@ -1317,9 +1317,9 @@ Public Class Form1
     End Sub
 
     Private Sub tmrFirstActivate_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrFirstActivate.Tick
-        ' FormLoads counts ticks and is passed as the restore step number.
-        FormLoads += 1
-        RestoreLastProperties(FormLoads)
+        ' RestoreStep counts ticks and is passed as the restore step number.
+        RestoreStep += 1
+        RestoreLastProperties(RestoreStep)
     End Sub
 
 End Class

@@ -63,28 +63,28 @@ Partial Public Class RTB
     ''' </summary>
     Public Function WordCount(Txt As String) As Long
 
-        Dim T1, T2, T3 As Long
+        Dim DoubleSpaceAt, LengthWithSpaces, LengthWithoutSpaces As Long
 
         Dim Str As String = Replace(Txt, vbLf, " ")
 
-        T1 = InStr(Str, "  ")
-        Do Until T1 = 0
+        DoubleSpaceAt = InStr(Str, "  ")
+        Do Until DoubleSpaceAt = 0
             Str = Replace(Str, "  ", " ")
-            T1 = InStr(Str, "  ")
+            DoubleSpaceAt = InStr(Str, "  ")
         Loop
 
         Str = Trim(Str)
 
-        T2 = Len(Str)
+        LengthWithSpaces = Len(Str)
 
         Str = Replace(Str, " ", "")
 
-        T3 = Len(Str)
+        LengthWithoutSpaces = Len(Str)
 
         If Str = "" Then
             Return 0
         Else
-            Return T2 - T3 + 1
+            Return LengthWithSpaces - LengthWithoutSpaces + 1
         End If
 
     End Function
@@ -151,14 +151,14 @@ Partial Public Class RTB
 
     Public Function Price() As String
 
-        Dim Rs As String
+        Dim Result As String
         Dim HourPrice As Double = 80000
-        Dim D As Object
-        Dim f As RSDate
-        Dim M, V, V2 As Integer
-        Dim Vm As Object
+        Dim StoredPrice As Object
+        Dim Dates As RSDate
+        Dim Minutes, Total, TotalWithTax As Integer
+        Dim MinutePrice As Object
         Dim T0 As Integer
-        Dim V1 As String
+        Dim MWord As String
 
 
         Try
@@ -167,46 +167,46 @@ Partial Public Class RTB
             ' the function returns Nothing.
             T0 = 10
 
-            D = GetProperty(mdlProperties.Pstr, "HourPrice")
+            StoredPrice = GetProperty(mdlProperties.Pstr, "HourPrice")
             T0 = 20
-            If D <> "" Then
+            If StoredPrice <> "" Then
                 T0 = 30
                 ' Seven characters at most keeps CInt within Integer range, since 9999999 is the
                 ' largest such number.
-                If D.ToString.Length < 8 Then
+                If StoredPrice.ToString.Length < 8 Then
                     T0 = 40
-                    If IsNumeric(D) Then
-                        HourPrice = CInt(D)
+                    If IsNumeric(StoredPrice) Then
+                        HourPrice = CInt(StoredPrice)
                     End If
                 End If
             End If
 
             T0 = 50
 
-            Vm = Math.Round(HourPrice / 60, 0)
-            Dim S As Object = Form1.EzPl1.EzP1.Duration
-            M = SecToM(S)
-            V = HourPrice * M / 60
+            MinutePrice = Math.Round(HourPrice / 60, 0)
+            Dim Seconds As Object = Form1.EzPl1.EzP1.Duration
+            Minutes = SecToM(Seconds)
+            Total = HourPrice * Minutes / 60
             ' Dividing by 57 instead of 60 scales the total by 60/57, about 1.053.
-            V2 = HourPrice * M / 57
-            ' Rounds to the nearest 100. With HourPrice 80000 and 45 minutes, V is 60000, and V2
-            ' is 80000*45/57 = 63157.9, stored as 63158 and rounded to 63200.
-            V = Math.Round(V / 100, 0) * 100
-            V2 = Math.Round(V2 / 100, 0) * 100
+            TotalWithTax = HourPrice * Minutes / 57
+            ' Rounds to the nearest 100. With HourPrice 80000 and 45 minutes, Total is 60000, and
+            ' TotalWithTax is 80000*45/57 = 63157.9, stored as 63158 and rounded to 63200.
+            Total = Math.Round(Total / 100, 0) * 100
+            TotalWithTax = Math.Round(TotalWithTax / 100, 0) * 100
 
             T0 = 4
-            V1 = GetMWord(rtbIsLang2)
+            MWord = GetMWord(rtbIsLang2)
             T0 = 5
-            f = CalculateAllDates()
-            Rs = "مدت: (" & SecToHM(S) & ") معادل " & SecToM(S) & " دقیقه"
-            Rs = Rs & vbCrLf & "مبلغ واحد: هر دقیقه " & Vm & "هر ساعت " & HourPrice & "تومان" & vbCrLf & _
-                  "مجموع مبلغ: " & V & " تومان" & vbCrLf & _
-                   "با 5% مالیات: " & V2 & vbCrLf & _
-                  "تاریخ پیاده سازی: " & f.ShamsiDate & "(" & f.MiladiDate & ")" & vbCrLf & "پیاده ساز: " & vbCrLf & _
+            Dates = CalculateAllDates()
+            Result = "مدت: (" & SecToHM(Seconds) & ") معادل " & SecToM(Seconds) & " دقیقه"
+            Result = Result & vbCrLf & "مبلغ واحد: هر دقیقه " & MinutePrice & "هر ساعت " & HourPrice & "تومان" & vbCrLf & _
+                  "مجموع مبلغ: " & Total & " تومان" & vbCrLf & _
+                   "با 5% مالیات: " & TotalWithTax & vbCrLf & _
+                  "تاریخ پیاده سازی: " & Dates.ShamsiDate & "(" & Dates.MiladiDate & ")" & vbCrLf & "پیاده ساز: " & vbCrLf & _
                   "ویراستار: " & vbCrLf & vbCrLf & "فهرست مطالب: " & vbCrLf & "الف) مقدمه" & vbCrLf & vbCrLf & _
-                  "الف) مقدمه" & vbCrLf & V1 & ":"
+                  "الف) مقدمه" & vbCrLf & MWord & ":"
 
-            Return Rs
+            Return Result
 
         Catch ex As Exception
             MsgBox("Function Price error" & T0 & ": " & ex.Message)
@@ -258,15 +258,15 @@ Partial Public Class RTB
 
         Dim Index, L As Integer
         Dim Rs As String
-        Dim i4 As Integer = 1
-        If IsFarsi Then i4 = 2
+        Dim LangDigit As Integer = 1
+        If IsFarsi Then LangDigit = 2
         Try
 
 
             Dim V1 As String = GetMWord(IsFarsi)
             ' The key joins the phrase number and a language digit, 1 for English and 2 for
             ' Persian, so phrase 2 in Persian reads RandomPhrase22.
-            Dim S As String = GetProperty(mdlProperties.Pstr, "RandomPhrase" & PhraseNumber & i4)
+            Dim S As String = GetProperty(mdlProperties.Pstr, "RandomPhrase" & PhraseNumber & LangDigit)
             Dim ArrStr() As String = Split(S, vbTab)
             L = ArrStr.Length
 
@@ -431,7 +431,7 @@ Partial Public Class RTB
 
         Dim NewWord As String
         Dim Character As Integer
-        Dim EngOrFa As Boolean
+        Dim IsEnglish As Boolean
 
         If Ask Then
             NewWord = InputBox("Enter the new word to add to Dictionary: ", "New RichTextBoxWordPunctuations For Farsi Dictionary", LastMistake)
@@ -446,14 +446,14 @@ Partial Public Class RTB
             ' Anything else, digits included, goes to the Persian list.
             Character = Asc(NewWord)
 
-            EngOrFa = False
+            IsEnglish = False
             If Character > 96 And Character < 123 Then
-                EngOrFa = True
+                IsEnglish = True
             ElseIf Character > 64 And Character < 91 Then
-                EngOrFa = True
+                IsEnglish = True
             End If
 
-            If EngOrFa Then 'English
+            If IsEnglish Then 'English
                 ' Entries take the same line feed, word, carriage return form the spell checks
                 ' search for. The in-memory list is updated so the word is accepted at once, while
                 ' the file receives only the new words.

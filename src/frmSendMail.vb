@@ -54,18 +54,18 @@ Public Class frmSendMail
 
     Private Sub frmSendMail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CheckedListBox1.Items.Clear()
-        Dim dirs() As String
-        Dim ed As String = GetProperty(Pstr, "SelectedEditors")
+        Dim EditorLines() As String
+        Dim SavedEditors As String = GetProperty(Pstr, "SelectedEditors")
         Try
-            dirs = IO.File.ReadAllLines("editors.txt")
+            EditorLines = IO.File.ReadAllLines("editors.txt")
             ' The first two lines of editors.txt are always skipped, as are lines of three
             ' characters or fewer and lines starting with "#".
-            For i = 2 To dirs.Length - 1
-                If dirs(i).Length > 3 And Strings.Left(dirs(i), 1) <> "#" Then
-                    Dim itemIndex As Integer = CheckedListBox1.Items.Add(dirs(i))
+            For i = 2 To EditorLines.Length - 1
+                If EditorLines(i).Length > 3 And Strings.Left(EditorLines(i), 1) <> "#" Then
+                    Dim itemIndex As Integer = CheckedListBox1.Items.Add(EditorLines(i))
                     ' The saved list is "a@x,b@y,", so an editor is pre-checked only when its
                     ' whole address is one of its entries.
-                    If InStr("," & ed, "," & dirs(i) & ",") > 0 Then
+                    If InStr("," & SavedEditors, "," & EditorLines(i) & ",") > 0 Then
                         CheckedListBox1.SetItemChecked(itemIndex, True)
                     End If
                 End If

@@ -262,38 +262,38 @@ Public Class frmWordAnalyzer
 #Region "Background Worker"
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim R1, R2 As String
-        Dim temp As String
+        Dim AllWords As String
         Try
             WordsArray.NewWords = 0
             ' FileIndex is a form field so Timer1_Tick can read which file is being processed.
             For FileIndex = 0 To WordsArray.FileString.Length - 1
                 Dim i As Integer = FileIndex
                 If WordsArray.FileString(i) <> "" Then
-                    ' temp holds every word already written, so a word is listed only for the
+                    ' AllWords holds every word already written, so a word is listed only for the
                     ' first file that has it.
-                    R1 = RemoveDuplicates(WordsArray.FileString(i), temp)
-                    temp += R1
-                    ' R1 is already in temp here, so R2 adds only the parts of NF-joined words
+                    R1 = RemoveDuplicates(WordsArray.FileString(i), AllWords)
+                    AllWords += R1
+                    ' R1 is already in AllWords here, so R2 adds only the parts of NF-joined words
                     ' that were not seen as whole words.
-                    R2 = RemoveDuplicates(WordsArray.FileStringWithoutNF(i), temp)
-                    temp += R2
+                    R2 = RemoveDuplicates(WordsArray.FileStringWithoutNF(i), AllWords)
+                    AllWords += R2
 
                     ' Change the format of i and then add to it the file name. The name will be stored in strFilePath1
-                    Dim j As Integer = i + 1
-                    Dim R As String
+                    Dim FileNumber As Integer = i + 1
+                    Dim Prefix As String
                     ' Pads the file number to three digits: 7 gives "007-", 42 gives "042-", 123
                     ' gives "123-".
-                    If j < 10 Then
-                        R = "00" & j & "-"
-                    ElseIf j < 100 Then
-                        R = "0" & j & "-"
+                    If FileNumber < 10 Then
+                        Prefix = "00" & FileNumber & "-"
+                    ElseIf FileNumber < 100 Then
+                        Prefix = "0" & FileNumber & "-"
                     Else
-                        R = j & "-"
+                        Prefix = FileNumber & "-"
                     End If
-                    Dim FN As String
+                    Dim ShortName As String
                     Dim strFilePath1 As String = WordsArray.FilePathAndName(i)
-                    FN = FileFromFullPath(strFilePath1)
-                    strFilePath1 = FolderPath + "\" + R + FN
+                    ShortName = FileFromFullPath(strFilePath1)
+                    strFilePath1 = FolderPath + "\" + Prefix + ShortName
 
                     ' A file that adds no new words gets no output file.
                     If Not R1 = "" Or Not R2 = "" Then
@@ -301,10 +301,10 @@ Public Class frmWordAnalyzer
                     End If
                 End If
             Next
-            temp = Replace(temp, vbCrLf + vbCrLf, vbCrLf)
-            File.WriteAllText(FolderPath + "\000-AllDictionaries.txt", temp)
+            AllWords = Replace(AllWords, vbCrLf + vbCrLf, vbCrLf)
+            File.WriteAllText(FolderPath + "\000-AllDictionaries.txt", AllWords)
             ' Read by RunWorkerCompleted to count the final words.
-            FinalString = temp
+            FinalString = AllWords
         Catch ex As Exception
             MsgBox("Analyze Words:" + ex.Message)
             ' Handed on as the run's error, so no results are reported for it.
@@ -313,17 +313,17 @@ Public Class frmWordAnalyzer
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim i, j As Integer
+        Dim i, Percent As Integer
         Try
             lblWords.Text = WordsArray.NewWords & " words extracted from " & WordsArray.TotalWords
             i = FileIndex
             If i > 0 Then i -= 1
             ' FileIndex points at the file still in progress. Example: FileIndex = 5 of 20 files
             ' gives 4 / 20 * 100 = 20%.
-            j = i / FileListBox1.Items.Count * 100
-            lblProgress.Text = j & "%"
-            ProgressBar1.Value = j
-            tbProgress.Text = WordsArray.NewWords & " words extracted from " & WordsArray.TotalWords & " " & j & "%"
+            Percent = i / FileListBox1.Items.Count * 100
+            lblProgress.Text = Percent & "%"
+            ProgressBar1.Value = Percent
+            tbProgress.Text = WordsArray.NewWords & " words extracted from " & WordsArray.TotalWords & " " & Percent & "%"
             tbProgress.SelectionStart = 0
             tbProgress.SelectionLength = tbProgress.Text.Length
             AxWindowsMediaPlayer1.URL = "group.wav"

@@ -142,7 +142,7 @@ Module mdlEZCorrect
     End Function
 
     Public Function CorrectShan(ByVal Txt As CorrectionResult) As CorrectionResult
-        Dim T4, T5 As String
+        Dim Before, WithoutWord As String
         Dim TotalRow As Long
         Dim StrWord As String = " شان "
         Dim NewWord As String = " شأن "
@@ -150,11 +150,11 @@ Module mdlEZCorrect
         CorrectShan.Count = 0
         ' Not driven by a list, so RemainingRows is not reduced for this stage.
         If InStr(CorrectShan.Text, StrWord) > 0 Then
-            T4 = CorrectShan.Text
+            Before = CorrectShan.Text
             CorrectShan.Text = Replace(CorrectShan.Text, StrWord, NewWord)
-            T5 = Replace(T4, StrWord, "")
-            TotalRow = Len(T4) - Len(T5)
-            ' Each replaced occurrence shortens T5 by Len(StrWord), which is 5 here. For
+            WithoutWord = Replace(Before, StrWord, "")
+            TotalRow = Len(Before) - Len(WithoutWord)
+            ' Each replaced occurrence shortens WithoutWord by Len(StrWord), which is 5 here. For
             ' example, 10 characters removed gives Count = 2.
             If TotalRow > 0 Then CorrectShan.Count = TotalRow / Len(StrWord)
         End If

@@ -47,8 +47,8 @@ Module mdlProperties
     ''' Returns the new text and does not change Pstr, so callers must keep the result themselves.
     ''' </summary>
     Public Function SetProperty(ByVal Str As String, ByVal PropertyName As String, ByVal PropertyValue As Object, Optional ByVal SaveToFile As Boolean = False) As Object
-        Dim PV1 As String
-        Dim PV2 As String
+        Dim StoredLine As String
+        Dim Key As String
         Dim s() As String
         Dim resultStr As String
         If PropertyName = "" Then
@@ -56,14 +56,14 @@ Module mdlProperties
         End If
         Dim pn As String = PropertyName.ToLower()
         PropertyValue = Trim(PropertyValue)
-        PV2 = vbCrLf & pn & ": "
+        Key = vbCrLf & pn & ": "
         ' The stored line as it stands, whatever the case of its name and the spaces before its
         ' value, as GetProperty reads it.
-        Dim Found As Integer = InStr(LCase(Str), PV2)
-        PV1 = Split(Mid(Str, Found + 2), vbCrLf)(0)
+        Dim Found As Integer = InStr(LCase(Str), Key)
+        StoredLine = Split(Mid(Str, Found + 2), vbCrLf)(0)
         resultStr = Str
         ReDim s(1)
-        s(0) = vbCrLf & PV1
+        s(0) = vbCrLf & StoredLine
         s(1) = vbCrLf & pn & ": " & PropertyValue
         If Found < 1 Then
             resultStr = Str & vbCrLf & pn & ": " & PropertyValue
